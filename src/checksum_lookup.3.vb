@@ -215,15 +215,6 @@ Partial Public Class checksum_lookup
             Dim z As Integer
             y = -1
             x = -1
-            ' Clears only the entries filled by the previous lookup, then marks the table empty
-            ' with -1.
-            For i = 0 To last_lb_tbl
-                lb_tbl(i) = 0
-                lb_xref_tbl(i) = 0
-                lb_type_m(i) = 0
-                lb_type_s(i) = 0
-            Next
-            last_lb_tbl = -1
             ' is there any text on the clipboard?
             If cb_data.GetDataPresent(DataFormats.Text) Then
                 ' yes, so get the data
@@ -302,96 +293,7 @@ Partial Public Class checksum_lookup
                         End If
                     End While
                 End If
-                ' Builds a list of distinct (cell 6, cell 7) pairs from the result rows. Each pair
-                ' records whether "m" rows or other rows were seen for it. Rows whose cell 6 is
-                ' not a positive number are skipped.
-                For i = 0 To DataGridView1.Rows.Count - 1
-
-                    If Val(DataGridView1.Rows(i).Cells(6).Value) > 0 Then
-                        If last_lb_tbl = -1 Then
-                            last_lb_tbl = last_lb_tbl + 1
-                            lb_tbl(last_lb_tbl) = Val(DataGridView1.Rows(i).Cells(6).Value)
-                            lb_xref_tbl(last_lb_tbl) = Val(DataGridView1.Rows(i).Cells(7).Value)
-                        Else
-                            x = 0
-                            For y = 0 To last_lb_tbl
-                                If lb_tbl(y) = Val(DataGridView1.Rows(i).Cells(6).Value) And lb_xref_tbl(y) = Val(DataGridView1.Rows(i).Cells(7).Value) Then
-                                    Select Case DataGridView1.Rows(i).Cells(2).Value
-                                        Case "m" : lb_type_m(y) = True
-                                        Case Else : lb_type_s(y) = True
-                                    End Select
-                                    ' x is a found flag. True stored in an Integer is -1, so the
-                                    ' checks below test against 0.
-                                    x = True
-                                    Exit For
-                                End If
-                            Next y
-                            If x = 0 Then
-                                last_lb_tbl = last_lb_tbl + 1
-                                lb_tbl(last_lb_tbl) = Val(DataGridView1.Rows(i).Cells(6).Value)
-                                lb_xref_tbl(last_lb_tbl) = Val(DataGridView1.Rows(i).Cells(7).Value)
-                                Select Case DataGridView1.Rows(i).Cells(2).Value
-                                    Case "m" : lb_type_m(last_lb_tbl) = True
-                                    Case Else : lb_type_s(last_lb_tbl) = True
-                                End Select
-                            End If
-                        End If
-                    End If
-                Next i
-                For i = 0 To last_lb_tbl
-                    Try
-                        If select_db_lb.Checked = True Then
-                            lb_checksumDataTable = tdbadapter_lb.GetDataBylbxref(lb_tbl(i), lb_xref_tbl(i))
-                        Else
-                            lb_checksumDataTable = tdbadapter_gd.GetDataBylbxref(lb_tbl(i), lb_xref_tbl(i))
-                        End If
-                        If lb_checksumDataTable.Rows.Count > 0 Then
-                            For y = 0 To lb_checksumDataTable.Rows.Count - 1
-                                x = 0
-                                For z = 0 To DataGridView1.Rows.Count - 1
-                                    ' A stored row counts as present when its column 0 value
-                                    ' equals cell 0 of any grid row.
-                                    If DataGridView1.Rows(z).Cells(0).Value = lb_checksumDataTable.Rows(y)(0).ToString Then
-                                        x = True
-                                        Exit For
-                                    End If
-                                Next z
-                                If x = 0 Then
-                                    Select Case lb_checksumDataTable.Rows(y)(2).ToString
-                                        ' A recording's row is reported missing only when its type
-                                        ' was present in the given list for that recording. If
-                                        ' only "m" lines were given, the other checksum files of
-                                        ' that recording are not listed as missing.
-                                        Case "m" : If lb_type_m(i) <> True Then x = True
-                                        Case Else : If lb_type_s(i) <> True Then x = True
-                                    End Select
-                                    If x = 0 Then
-                                        DataGridView1.Rows.Add( _
-                                            "", _
-                                            "", _
-                                            "", _
-                                            lb_checksumDataTable.Rows(y)(0).ToString, _
-                                            lb_checksumDataTable.Rows(y)(1).ToString, _
-                                            lb_checksumDataTable.Rows(y)(2).ToString, _
-                                            lb_checksumDataTable.Rows(y)(3).ToString, _
-                                            Format(Val(lb_checksumDataTable.Rows(y)(4).ToString), "#"))
-                                        If Val(lb_checksumDataTable.Rows(y)(4).ToString) > 0 Then
-                                            ' The new row sits at RowCount - 2 only while the grid
-                                            ' keeps its blank new-row line at the end.
-                                            DataGridView1.Rows(DataGridView1.RowCount - 2).Cells(7).Style.BackColor = Color.PaleGreen
-                                        End If
-                                        DataGridView1.Rows(DataGridView1.RowCount - 2).Cells(3).Style.BackColor = Color.Pink
-                                        Select Case lb_checksumDataTable.Rows(y)(2).ToString
-                                            Case "m" : cnt_m_missing = cnt_m_missing + 1
-                                            Case Else : cnt_s_missing = cnt_s_missing + 1
-                                        End Select
-                                    End If
-                                End If
-                            Next y
-                        End If
-                    Catch ex As Exception
-                    End Try
-                Next i
+                add_missing_rows(tdbadapter_lb, tdbadapter_gd, 0)
             Else
                 MsgBox("clipboard does not contain delimited text")
             End If
@@ -419,6 +321,116 @@ Partial Public Class checksum_lookup
         End Try
 
         Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Lists the distinct recordings that the rows from start_row on matched and adds each
+    ''' recording's missing rows. The clipboard lookup passes 0, Lookup Listbox the group's start row.
+    ''' </summary>
+    Private Sub add_missing_rows(ByVal tdbadapter_lb As checksum_lookup_DataDataSetTableAdapters.lb_checksum1TableAdapter, _
+    ByVal tdbadapter_gd As checksum_lookup_DataDataSetTableAdapters.lb_checksum2TableAdapter, ByVal start_row As Integer)
+        Dim lb_checksumDataTable As DataTable
+        Dim i, x, y, z As Integer
+        ' Clears only the entries filled by the previous lookup, then marks the table empty
+        ' with -1.
+        For i = 0 To last_lb_tbl
+            lb_tbl(i) = 0
+            lb_xref_tbl(i) = 0
+            lb_type_m(i) = 0
+            lb_type_s(i) = 0
+        Next
+        last_lb_tbl = -1
+        ' Builds a list of distinct (cell 6, cell 7) pairs from the result rows. Each pair
+        ' records whether "m" rows or other rows were seen for it. Rows whose cell 6 is
+        ' not a positive number are skipped.
+        For i = start_row To DataGridView1.Rows.Count - 1
+
+            If Val(DataGridView1.Rows(i).Cells(6).Value) > 0 Then
+                If last_lb_tbl = -1 Then
+                    last_lb_tbl = last_lb_tbl + 1
+                    lb_tbl(last_lb_tbl) = Val(DataGridView1.Rows(i).Cells(6).Value)
+                    lb_xref_tbl(last_lb_tbl) = Val(DataGridView1.Rows(i).Cells(7).Value)
+                    If DataGridView1.Rows(i).Cells(2).Value = "m" Then lb_type_m(last_lb_tbl) = True Else lb_type_s(last_lb_tbl) = True
+                Else
+                    x = 0
+                    For y = 0 To last_lb_tbl
+                        If lb_tbl(y) = Val(DataGridView1.Rows(i).Cells(6).Value) And lb_xref_tbl(y) = Val(DataGridView1.Rows(i).Cells(7).Value) Then
+                            Select Case DataGridView1.Rows(i).Cells(2).Value
+                                Case "m" : lb_type_m(y) = True
+                                Case Else : lb_type_s(y) = True
+                            End Select
+                            ' x is a found flag. True stored in an Integer is -1, so the
+                            ' checks below test against 0.
+                            x = True
+                            Exit For
+                        End If
+                    Next y
+                    If x = 0 Then
+                        last_lb_tbl = last_lb_tbl + 1
+                        lb_tbl(last_lb_tbl) = Val(DataGridView1.Rows(i).Cells(6).Value)
+                        lb_xref_tbl(last_lb_tbl) = Val(DataGridView1.Rows(i).Cells(7).Value)
+                        Select Case DataGridView1.Rows(i).Cells(2).Value
+                            Case "m" : lb_type_m(last_lb_tbl) = True
+                            Case Else : lb_type_s(last_lb_tbl) = True
+                        End Select
+                    End If
+                End If
+            End If
+        Next i
+        For i = 0 To last_lb_tbl
+            Try
+                If select_db_lb.Checked = True Then
+                    lb_checksumDataTable = tdbadapter_lb.GetDataBylbxref(lb_tbl(i), lb_xref_tbl(i))
+                Else
+                    lb_checksumDataTable = tdbadapter_gd.GetDataBylbxref(lb_tbl(i), lb_xref_tbl(i))
+                End If
+                If lb_checksumDataTable.Rows.Count > 0 Then
+                    For y = 0 To lb_checksumDataTable.Rows.Count - 1
+                        x = 0
+                        For z = start_row To DataGridView1.Rows.Count - 1
+                            ' A stored row counts as present when its column 0 value
+                            ' equals cell 0 of any grid row from start_row on.
+                            If DataGridView1.Rows(z).Cells(0).Value = lb_checksumDataTable.Rows(y)(0).ToString Then
+                                x = True
+                                Exit For
+                            End If
+                        Next z
+                        If x = 0 Then
+                            Select Case lb_checksumDataTable.Rows(y)(2).ToString
+                                ' A recording's row is reported missing only when its type
+                                ' was present in the given list for that recording. If
+                                ' only "m" lines were given, the other checksum files of
+                                ' that recording are not listed as missing.
+                                Case "m" : If lb_type_m(i) <> True Then x = True
+                                Case Else : If lb_type_s(i) <> True Then x = True
+                            End Select
+                            If x = 0 Then
+                                DataGridView1.Rows.Add( _
+                                    "", _
+                                    "", _
+                                    "", _
+                                    lb_checksumDataTable.Rows(y)(0).ToString, _
+                                    lb_checksumDataTable.Rows(y)(1).ToString, _
+                                    lb_checksumDataTable.Rows(y)(2).ToString, _
+                                    lb_checksumDataTable.Rows(y)(3).ToString, _
+                                    Format(Val(lb_checksumDataTable.Rows(y)(4).ToString), "#"))
+                                If Val(lb_checksumDataTable.Rows(y)(4).ToString) > 0 Then
+                                    ' The new row sits at RowCount - 2 only while the grid
+                                    ' keeps its blank new-row line at the end.
+                                    DataGridView1.Rows(DataGridView1.RowCount - 2).Cells(7).Style.BackColor = Color.PaleGreen
+                                End If
+                                DataGridView1.Rows(DataGridView1.RowCount - 2).Cells(3).Style.BackColor = Color.Pink
+                                Select Case lb_checksumDataTable.Rows(y)(2).ToString
+                                    Case "m" : cnt_m_missing = cnt_m_missing + 1
+                                    Case Else : cnt_s_missing = cnt_s_missing + 1
+                                End Select
+                            End If
+                        End If
+                    Next y
+                End If
+            Catch ex As Exception
+            End Try
+        Next i
     End Sub
 
     Private Sub ListBox2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox2.DoubleClick

@@ -6,6 +6,7 @@ Partial Public Class checksum_lookup
 
     Public Sub filter_listbox2_file(ByVal thefile As String, ByRef cnt As Integer, _
     ByRef err_list As String, ByVal group As String)
+        thefile = Replace(thefile, "/", "\") : group = Replace(group, "/", "\")
         ' 2017.02.17 only add selected files to listbox2
         If FilterListboxTomychecksumstxtOnlyToolStripMenuItem.Checked = True Then
             ' When the filter is on, files for which is_mcs_gen_file returns 0 are not added.
@@ -32,6 +33,7 @@ Partial Public Class checksum_lookup
         End Select
     End Sub
     Public Sub sort_listbox(ByRef lbox As ListBox)
+        lbox.Sorted = True
     End Sub
     ''' <summary>
     ''' Only neighbouring duplicates are removed, so equal entries must be adjacent. i is not
@@ -383,6 +385,72 @@ Partial Public Class checksum_lookup
         ' This is also reached after the general error handler, so the wait cursor is always
         ' restored except on the file-read abort, which resets it itself.
         Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Closes the folder group whose "start of" row is start_row: adds the missing rows of the
+    ''' recordings it matched, its "end of" row and the next group's "start of" row, then one row
+    ''' for the folder on the Rename Folders tab with the reason and the name to rename to.
+    ''' </summary>
+    Public Sub add_reverse_lookup_rows(ByVal lb_checksum1TableAdapter1 As checksum_lookup_DataDataSetTableAdapters.lb_checksum1TableAdapter, _
+    ByVal lb_checksum2TableAdapter1 As checksum_lookup_DataDataSetTableAdapters.lb_checksum2TableAdapter, _
+    ByVal lb_datatable As DataTable, ByVal start_row As Integer, ByVal group As String, ByVal next_group As String)
+        Dim i, col, cnt_given, cnt_matched, cnt_xref, cnt_missing, cnt_unmatched As Integer
+        Dim existing_id, existing_xref As Long
+        Dim folder_name As String = Mid(group, InStrRev(group, "\") + 1)
+        Dim new_name As String = ""
+        Dim reason As String
+        Dim id As String = ""
+        Dim xref As String = ""
+        ' a checksum with several rows in the database was given once
+        For i = start_row + 1 To DataGridView1.Rows.Count - 2
+            If DataGridView1.Rows(i).Cells(0).Value > "" And DataGridView1.Rows(i).Cells(0).Value <> DataGridView1.Rows(i - 1).Cells(0).Value Then cnt_given = cnt_given + 1
+            If Val(DataGridView1.Rows(i).Cells(6).Value) = 0 Then cnt_unmatched = cnt_unmatched + 1
+            If Val(DataGridView1.Rows(i).Cells(6).Value) > 0 And Val(DataGridView1.Rows(i).Cells(7).Value) = 0 Then cnt_matched = cnt_matched + 1
+            If Val(DataGridView1.Rows(i).Cells(7).Value) > 0 Then cnt_xref = cnt_xref + 1
+        Next
+        cnt_missing = cnt_m_missing + cnt_s_missing
+        add_missing_rows(lb_checksum1TableAdapter1, lb_checksum2TableAdapter1, start_row)
+        cnt_missing = cnt_m_missing + cnt_s_missing - cnt_missing
+
+        DataGridView1.Rows.Add("end of", group, "", "", "", "", "", "")
+        For col = 0 To DataGridView1.ColumnCount - 1
+            DataGridView1.Rows(DataGridView1.RowCount - 2).Cells(col).Style.BackColor = Color.LightSteelBlue
+        Next
+        If next_group <> "" Then
+            DataGridView1.Rows.Add("start of", next_group, "", "", "", "", "", "")
+            For col = 0 To DataGridView1.ColumnCount - 1
+                DataGridView1.Rows(DataGridView1.RowCount - 2).Cells(col).Style.BackColor = Color.LightSteelBlue
+            Next
+        End If
+
+        If last_lb_tbl = 0 Then
+            id = Format(lb_tbl(0), "#")
+            xref = Format(lb_xref_tbl(0), "#")
+        End If
+        If last_lb_tbl = -1 Then
+            reason = "no id found"
+        ElseIf last_lb_tbl > 0 Then
+            reason = "multiple found"
+        ElseIf cnt_missing > 0 Then
+            reason = "incomplete"
+        ElseIf cnt_unmatched > 0 Then
+            reason = "extra checksums"
+        Else
+            new_name = examine_folder(folder_name, existing_id, existing_xref, id, xref, 0)
+            If existing_id > 0 And existing_id = lb_tbl(0) And existing_xref = lb_xref_tbl(0) Then
+                reason = "folder has this id already"
+                new_name = ""
+            ElseIf existing_id > 0 Then
+                reason = "folder has different id"
+                new_name = ""
+            Else
+                reason = "id found"
+            End If
+        End If
+        If (IO.File.GetAttributes(group) And IO.FileAttributes.ReadOnly) <> 0 Then new_name = "read only"
+        DataGridView3.Rows.Add(reason = "id found" And new_name <> "read only", group, folder_name, new_name, id, xref, reason, _
+            Format(cnt_given, "#"), Format(cnt_matched, "#"), Format(cnt_xref, "#"), Format(cnt_missing, "#"))
     End Sub
 
 End Class

@@ -1,0 +1,8 @@
+CREATE TABLE lb_checksum (
+    checksum NCHAR(32) NOT NULL COLLATE NOCASE,
+    filename NVARCHAR(200) NOT NULL COLLATE NOCASE,
+    type NCHAR(1) NOT NULL COLLATE NOCASE,
+    lb INT NOT NULL,
+    xref SMALLINT NOT NULL,
+    PRIMARY KEY (checksum, lb, xref)
+);
