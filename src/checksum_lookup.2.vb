@@ -23,8 +23,8 @@ Partial Public Class checksum_lookup
         Try
             ' This pattern needs "-lbdir-" right after the number, so xref files never match here
             ' and are left to the second pass. Files from this pass are stored with xref 0.
-            For Each foundLBdir In My.Computer.FileSystem.GetFiles("c:\aaa-work\ellanix\CD\lb\files-test-1", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "LBF-?????-lbdir-*")
-                len1 = InStrRev(foundLBdir, "\")
+            For Each foundLBdir In My.Computer.FileSystem.GetFiles(My.Settings.lbdir_folder, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "LBF-?????-lbdir-*")
+                len1 = InStrRev(Replace(foundLBdir, "/", "\"), "\")
 
                 filename_for_error = Mid(foundLBdir, len1 + 1, Len(foundLBdir) - len1)
                 ' Companion .md5.txt files match the pattern but are not listings, so they are
@@ -51,8 +51,8 @@ Partial Public Class checksum_lookup
 
         'for lbdir
         Try
-            For Each foundLBdir In My.Computer.FileSystem.GetFiles("c:\aaa-work\ellanix\CD\lb\files-test-1", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "LBF-?????-xref-?????-lbdir.txt")
-                len1 = InStrRev(foundLBdir, "\")
+            For Each foundLBdir In My.Computer.FileSystem.GetFiles(My.Settings.lbdir_folder, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "LBF-?????-xref-?????-lbdir.txt")
+                len1 = InStrRev(Replace(foundLBdir, "/", "\"), "\")
 
                 filename_for_error = Mid(foundLBdir, len1 + 1, Len(foundLBdir) - len1)
                 If Mid(filename_for_error, Len(filename_for_error) - 8 + 1, 8) = ".md5.txt" Then

@@ -180,7 +180,7 @@ Partial Public Class checksum_lookup
             Return
         End If
 
-        url = "https://etreedb.org/md5_lookup.php?md5=" & s
+        url = My.Settings.etree_md5_lookup & s
 
         web_checksum_etree_lookup(url, sn, s1, msg)
 
@@ -204,7 +204,7 @@ Partial Public Class checksum_lookup
                 ' The second checksum is tried only when the first found nothing. s1 is cleared
                 ' because the lookup appends to it.
                 If sfolder2 > "" Then
-                    url = "https://etreedb.org/md5_lookup.php?md5=" & sfolder2
+                    url = My.Settings.etree_md5_lookup & sfolder2
                     s1 = ""
                     web_checksum_etree_lookup(url, sn, s1, msg)
                     If msg > "" Then
@@ -434,7 +434,7 @@ Partial Public Class checksum_lookup
                 ' test.
                 s = Replace(ListBox2.SelectedItems.Item(i).ToString, "\\\", "\")
                 If My.Computer.FileSystem.FileExists(s) Then
-                    System.Diagnostics.Process.Start("notepad", s)
+                    System.Diagnostics.Process.Start("notepad", Replace(s, "\", "/"))
                 Else
                     MsgBox("could not find file: " & s)
                     Return
