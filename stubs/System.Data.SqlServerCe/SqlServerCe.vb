@@ -204,14 +204,15 @@ Namespace System.Data.SqlServerCe
             Return c
         End Function
 
+        ' A file that SQLite cannot read as a sound database fails; a missing one raises.
         Public Function Verify() As Boolean
-            Using c As SqliteConnection = open_file()
-                Try
+            Try
+                Using c As SqliteConnection = open_file()
                     Return CStr(New SqliteCommand("PRAGMA integrity_check", c).ExecuteScalar()) = "ok"
-                Catch ex As SqliteException
-                    Return False
-                End Try
-            End Using
+                End Using
+            Catch ex As SqliteException When IO.File.Exists(path)
+                Return False
+            End Try
         End Function
 
         ' Nothing as the destination compacts the file in place.
@@ -224,7 +225,7 @@ Namespace System.Data.SqlServerCe
         ' Copies every row that can still be read into a new file, which then replaces the old one.
         Public Sub Repair(ByVal connectionString As String, ByVal options As RepairOption)
             Dim new_path As String = path & ".repair"
-            If IO.File.Exists(new_path) Then IO.File.Delete(new_path)
+            IO.File.WriteAllBytes(new_path, New Byte() {})
             Using c As SqliteConnection = open_file()
                 Dim tables As New Collections.Generic.List(Of String())
                 Using r As SqliteDataReader = New SqliteCommand("SELECT name, sql FROM sqlite_master WHERE type = 'table'", c).ExecuteReader()

@@ -115,8 +115,18 @@ Public Module helpers
 
     ' A menu item or button clicked with its message boxes answered OK.
     Public Function click(ByVal item As Object, Optional ByVal answer As DialogResult = DialogResult.OK) As List(Of String)
+        show_tab_of(item)
         Return answer_boxes(answer, Sub() item.PerformClick())
     End Function
+
+    ' A control is clicked on the tab it stands on.
+    Public Sub show_tab_of(ByVal item As Object)
+        Dim c As Control = TryCast(item, Control)
+        While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        End While
+    End Sub
 
     ' A grid's current cell set, as a click on it sets it.
     Public Sub select_cell(ByVal grid As DataGridView, ByVal row As Integer, ByVal col As Integer)
