@@ -90,7 +90,8 @@ Public Module helpers
     End Function
 
     ' Runs action; every message box it shows is answered with answer (a box without that button
-    ' returns it all the same) and its text is returned.
+    ' returns it all the same) and its text is returned. Another dialog (a folder browser) is
+    ' answered OK as it stands.
     Public Function answer_boxes(ByVal answer As DialogResult, ByVal action As Action) As List(Of String)
         Dim texts As New List(Of String)
         Dim timer As New Timer()
@@ -100,6 +101,8 @@ Public Module helpers
                                        If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
                                            texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                                            f.DialogResult = answer
+                                       ElseIf f.Modal AndAlso f.Visible Then
+                                           f.DialogResult = DialogResult.OK
                                        End If
                                    Next
                                End Sub
@@ -126,6 +129,31 @@ Public Module helpers
             If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
             c = c.Parent
         End While
+    End Sub
+
+    ' A control's protected On... method called, as Windows Forms calls it for a user's action.
+    Public Function raise(ByVal control As Control, ByVal method As String, ByVal e As EventArgs, Optional ByVal answer As DialogResult = DialogResult.OK) As List(Of String)
+        show_tab_of(control)
+        Return answer_boxes(answer, Sub() control.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {e}))
+    End Function
+
+    ' Files and folders dropped on the list box.
+    Public Function drop(ByVal f As Global.checksum_lookup.checksum_lookup, ByVal ParamArray paths() As String) As List(Of String)
+        Return raise(f.ListBox2, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+    End Function
+
+    ' A path as the list box holds it.
+    Public Function windows_path(ByVal p As String) As String
+        Return Replace(p, "/", "\")
+    End Function
+
+    ' Files made with their lines, folders made as needed.
+    Public Sub write_files(ByVal root As String, ByVal ParamArray name_and_text() As String)
+        For i As Integer = 0 To UBound(name_and_text) Step 2
+            Dim file_name As String = Path.Combine(root, name_and_text(i))
+            Directory.CreateDirectory(Path.GetDirectoryName(file_name))
+            File.WriteAllText(file_name, name_and_text(i + 1))
+        Next
     End Sub
 
     ' A grid's current cell set, as a click on it sets it.
