@@ -21,7 +21,7 @@ Public MustInherit Class form_test
         f = start_form(boxes, answer, If(flags, New String() {}))
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         If f IsNot Nothing Then f.Dispose()
         clean_work_folder()
     End Sub

@@ -156,6 +156,15 @@ Public Module helpers
         Next
     End Sub
 
+    ' Messages handled, as the program's message loop handles them, until condition holds.
+    Public Sub wait_until(ByVal condition As Func(Of Boolean), ByVal seconds As Integer)
+        Dim until As Date = Now.AddSeconds(seconds)
+        While Not condition() And Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
     ' A grid's current cell set, as a click on it sets it.
     Public Sub select_cell(ByVal grid As DataGridView, ByVal row As Integer, ByVal col As Integer)
         grid.CurrentCell = grid.Rows(row).Cells(col)
