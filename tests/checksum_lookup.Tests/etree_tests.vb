@@ -5,7 +5,6 @@ Imports System.Net
 Public Class etree_tests
     Inherits form_test
 
-    Private root As String = temp_folder()
     Private stand_in As Process
     Private port As Integer
 

@@ -5,6 +5,7 @@ Public MustInherit Class form_test
 
     Protected f As Global.checksum_lookup.checksum_lookup
     Protected boxes As List(Of String)
+    Protected root As String = temp_folder()
 
     Public Sub New()
         settings.Reset()
@@ -24,6 +25,7 @@ Public MustInherit Class form_test
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         If f IsNot Nothing Then f.Dispose()
         clean_work_folder()
+        Shell("rm -rf """ & root & """", AppWinStyle.Hide, True)
     End Sub
 
 End Class

@@ -4,7 +4,6 @@ Imports System.IO
 Public Class listbox_tests
     Inherits form_test
 
-    Private root As String = temp_folder()
 
     Private Function items() As String()
         Return f.ListBox2.Items.Cast(Of String).ToArray()

@@ -4,7 +4,6 @@ Imports System.IO
 Public Class lookup_listbox_tests
     Inherits form_test
 
-    Private root As String = temp_folder()
     Private ReadOnly rows As Object()() = {New Object() {cs(1), "t01.flac", "f", 100, 0}, New Object() {cs(2), "t02.flac", "f", 100, 0}, _
         New Object() {cs(3), "t03.flac", "f", 100, 0}, New Object() {cs(21), "t01.flac", "f", 200, 0}, New Object() {cs(22), "t02.flac", "f", 200, 0}, _
         New Object() {cs(23), "t03.flac", "f", 200, 0}, New Object() {cs(31), "t01.flac", "f", 300, 0}, New Object() {cs(32), "t02.flac", "f", 300, 0}}
