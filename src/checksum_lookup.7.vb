@@ -434,6 +434,7 @@ Partial Public Class checksum_lookup
                 ' test.
                 s = Replace(ListBox2.SelectedItems.Item(i).ToString, "\\\", "\")
                 If My.Computer.FileSystem.FileExists(s) Then
+                    ' Handed on with "/", which Notepad takes too and Mono's argument parsing keeps.
                     System.Diagnostics.Process.Start("notepad", Replace(s, "\", "/"))
                 Else
                     MsgBox("could not find file: " & s)
