@@ -52,7 +52,7 @@ Partial Public Class checksum_lookup
         myDomain = AppDomain.CurrentDomain
 
         If in_debug_mode = True Then
-            work_folder = "c:\Users\devuser\Documents\checksum_lookup"
+            work_folder = My.Settings.debug_folder
             If Not Directory.Exists(work_folder) Then work_folder = "c:\Users\homeuser\Documents\checksum_lookup"
         Else
             work_folder = Application.StartupPath
@@ -62,7 +62,7 @@ Partial Public Class checksum_lookup
         If in_update_mode = True Then
             GroupBox3.Visible = True
             GroupBox3.Enabled = True
-            work_folder = "c:\Users\devuser\Documents\Visual Studio 2008\Projects\checksum_lookup\checksum_lookup"
+            work_folder = My.Settings.update_folder
             If Not Directory.Exists(work_folder) Then work_folder = "c:\Users\homeuser\Documents\Visual Studio 2008\Projects\checksum_lookup\checksum_lookup"
         End If
         If delete_mode = True Then
@@ -110,7 +110,7 @@ Partial Public Class checksum_lookup
         Else
             SwitchDatabasesToolStripMenuItem.Visible = False
         End If
-        set_database_character()
+        If select_db_lb.Enabled Or select_db_gd.Enabled Then set_database_character()
 
         ' A saved height above 0 means a position was saved. -ignore_start_positions keeps the
         ' default position.

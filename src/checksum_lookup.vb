@@ -175,7 +175,7 @@ Partial Public Class checksum_lookup
     '## other stuff
     '##
 
-    Dim history_file = "c:\users\user\documents\checksum_lookup\checksum_lookup_zip_ftp_history.txt"
+    Dim history_file = My.Settings.history_file
 
     ''' <summary>
     ''' Field initializers, including the lb_ arrays, run before this body. They cannot refer to

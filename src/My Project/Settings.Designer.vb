@@ -162,6 +162,33 @@ Namespace My
                 Return CType(Me("lbdir_folder"), String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("c:\Users\devuser\Documents\checksum_lookup")> _
+        Public ReadOnly Property debug_folder() As String
+            Get
+                Return CType(Me("debug_folder"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("c:\Users\devuser\Documents\Visual Studio 2008\Projects\checksum_lookup\checksum_lookup")> _
+        Public ReadOnly Property update_folder() As String
+            Get
+                Return CType(Me("update_folder"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("c:\users\user\documents\checksum_lookup\checksum_lookup_zip_ftp_history.txt")> _
+        Public ReadOnly Property history_file() As String
+            Get
+                Return CType(Me("history_file"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(), _

@@ -10,8 +10,12 @@ Public Class batch_tests
         write_files(root, "LBF-00100-lbdir-a.txt", cs(1) & "  t01.flac" & vbCrLf & cs(2) & "  t02.flac", "LBF-00200-lbdir-b.txt", "t01.shn " & cs(5), _
             "LBF-00100-xref-00003-lbdir.txt", cs(6) & "  t01.flac", "LBF-00100-lbdir-a.md5.txt", cs(7) & "  LBF-00100-lbdir-a.flac", "other.txt", cs(8) & "  t01.flac")
         settings("lbdir_folder") = root
+        write_files(root, "history.txt", "1=50=old" & vbNewLine)
+        settings("history_file") = Path.Combine(root, "history.txt")
         start(New Object()() {}, flags:=New String() {"cmdline_batch"})
-        Assert.Equal(New String() {"found: 3", "checksums: 4", "max_fn: 8"}, boxes.Skip(boxes.Count - 3).ToArray())
+        Assert.Equal(New String() {"found: 3", "checksums: 4", "max_fn: 8"}, boxes.ToArray())
+        Assert.Matches("^\d*=200=.+$", File.ReadAllLines(Path.Combine(root, "history.txt"))(0))
+        Assert.Equal("1=50=old", File.ReadAllLines(Path.Combine(root, "history.txt"))(1))
         Assert.Equal(New String() {cs(1) & "|t01.flac|m|100|0", cs(2) & "|t02.flac|m|100|0", cs(5) & "|t01.shn|f|200|0", cs(6) & "|t01.flac|m|100|3"}, _
             query(db_lb, "SELECT * FROM lb_checksum ORDER BY checksum").ToArray())
         Assert.Equal(4, File.ReadAllLines(Path.Combine(work_folder, "Checksum_Lookup_lb_flat_file.txt")).Length)

@@ -20,6 +20,12 @@ Public Module helpers
         make_database(db_gd, If(gd_rows, New Object()() {}))
     End Sub
 
+    ' Both databases made empty in another folder, as the -debug and -update folders hold them.
+    Public Sub make_databases_in(ByVal folder As String)
+        make_database(Path.Combine(folder, "checksum_lookup_lb_compact.sdf"), New Object()() {})
+        make_database(Path.Combine(folder, "checksum_lookup_gd_compact.sdf"), New Object()() {})
+    End Sub
+
     Public Sub make_database(ByVal db_file As String, ByVal rows As Object()())
         SqliteConnection.ClearAllPools()
         If File.Exists(db_file) Then File.Delete(db_file)

@@ -14,6 +14,8 @@ Public Class setup_tests
         f.select_db_gd.Checked = True
         click(f.savesettings)
         Assert.Equal("/tmp/start|http://127.0.0.1/lb/|00000|.html|gd", Join(New String() {settings.getfilestart, settings.ovr_prefix, settings.ovr_format, settings.ovr_suffix, settings.select_db}, "|"))
+        settings.Reload()
+        Assert.Equal("http://127.0.0.1/lb/", settings.ovr_prefix)
         Assert.Equal(0, settings.cl_height)
         f.ovr_prefix.Text = "changed"
         f.select_db_lb.Checked = True

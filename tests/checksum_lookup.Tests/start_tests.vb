@@ -21,6 +21,7 @@ Public Class start_tests
         f = start_form(boxes, DialogResult.OK)
         Assert.Contains("could not find either database", boxes(0))
         Assert.Equal("NO DATABASE FOUND", f.last_id.Text)
+        Assert.Equal("Checksum Lookup - NO DATABASE FOUND", f.Text)
         Assert.False(f.lookup_from_clipboard.Enabled Or f.lookup_from_files.Enabled)
     End Sub
 
@@ -63,10 +64,26 @@ Public Class start_tests
     End Sub
 
     <Fact>
-    Public Sub update_mode_shows_its_buttons()
-        start(New Object()() {}, flags:=New String() {"in_update_mode"})
+    Public Sub debug_mode_finds_the_databases_in_the_debug_folder()
+        make_databases_in(root)
+        settings("debug_folder") = root
+        f = start_form(boxes, DialogResult.OK, "in_debug_mode")
+        Assert.Empty(boxes)
+        Assert.Equal("Checksum Lookup - LB", f.Text)
+    End Sub
+
+    <Fact>
+    Public Sub update_mode_shows_its_buttons_and_loads_the_lbdir_listings_into_the_update_folder()
+        make_databases_in(root)
+        settings("update_folder") = root
+        write_files(root, "lbdir/LBF-00100-lbdir-a.txt", cs(1) & "  t01.flac")
+        settings("lbdir_folder") = Path.Combine(root, "lbdir")
+        f = start_form(boxes, DialogResult.OK, "in_update_mode")
+        Assert.Empty(boxes)
         f.TabControl1.SelectedTab = f.TabPage2
         Assert.True(f.GroupBox3.Visible And f.GroupBox3.Enabled)
+        Assert.Contains("found: 1", click(f.Button1))
+        Assert.Equal(New String() {cs(1) & "|t01.flac|m|100|0"}, query(Path.Combine(root, "checksum_lookup_lb_compact.sdf"), "SELECT * FROM lb_checksum").ToArray())
         Assert.Equal(New String() {"confirm copy sql database to compact", "inserted: "}, click(f.Button2).ToArray())
         Assert.Empty(click(f.Button2, DialogResult.Cancel).Skip(1))
         Assert.Equal(New String() {"obsolete - run checksum_loader"}, click(f.Button3).ToArray())
