@@ -129,86 +129,88 @@ Partial Public Class checksum_lookup
         Dim wline As String
         Dim fn As String
 
-        Dim reader As New System.IO.StreamReader(foundfile)
+        Using reader As New System.IO.StreamReader(foundfile)
 
-        ' Loop through each line in file. 
-        Do While reader.EndOfStream <> True
+            ' Loop through each line in file. 
+            Do While reader.EndOfStream <> True
 
-            wline = reader.ReadLine
-            cnt1 = 0
-            cnt = 0
-            i_start = 0
-            getout = 0
-            For cnt2 = 1 To Len(wline)
-                Dim q1 As String
-                q1 = Mid(wline, cnt2, 1)
-                ' Only lowercase hex counts here. The first run of 32 such characters wins, and
-                ' i_start marks where it begins. A longer run yields only its first 32 characters.
-                If q1 >= "a" And q1 <= "f" Then
-                ElseIf q1 >= "0" And q1 <= "9" Then
-                Else
-                    cnt = 0
-                    GoTo continue1
-                End If
-                cnt = cnt + 1
-                If cnt = 1 Then i_start = cnt2
-                If cnt = 32 Then
-                    getout = -1
-                    Exit For
-                End If
-continue1:
-            Next cnt2
-            If getout = -1 Then
-                fn = ""
-                cv_checksum = Mid(wline, i_start, 32)
-                gotbits = InStr(1, wline, "  [shntool]  ", CompareMethod.Binary)
-                If gotbits > 0 Then
-                    cv_type = "s"
-                    fn = Mid(wline, 46, Len(wline) - 45)
-                Else
-                    gotbits = InStr(1, wline, " [shntool] ", CompareMethod.Binary)
-                    If gotbits > 0 Then
-                        cv_type = "s"    ' best guess
-                        fn = Mid(wline, 44, Len(wline) - 43)
+                wline = reader.ReadLine
+                cnt1 = 0
+                cnt = 0
+                i_start = 0
+                getout = 0
+                For cnt2 = 1 To Len(wline)
+                    Dim q1 As String
+                    q1 = Mid(wline, cnt2, 1)
+                    ' Only lowercase hex counts here. The first run of 32 such characters wins, and
+                    ' i_start marks where it begins. A longer run yields only its first 32 characters.
+                    If q1 >= "a" And q1 <= "f" Then
+                    ElseIf q1 >= "0" And q1 <= "9" Then
                     Else
-                        ' With the checksum at column 1, 32 checksum characters plus two
-                        ' separators put the name at column 35. Otherwise the checksum is assumed
-                        ' to end the line after one space, so the last 33 characters are dropped.
-                        If i_start = 1 Then
-                            cv_type = "m"
-                            fn = Mid(wline, 35, Len(wline) - 34)
-                        Else
-                            cv_type = "f"
-                            fn = Mid(wline, 1, Len(wline) - 33)
-                        End If
-
+                        cnt = 0
+                        GoTo continue1
                     End If
+                    cnt = cnt + 1
+                    If cnt = 1 Then i_start = cnt2
+                    If cnt = 32 Then
+                        getout = -1
+                        Exit For
+                    End If
+continue1:
+                Next cnt2
+                If getout = -1 Then
+                    fn = ""
+                    cv_checksum = Mid(wline, i_start, 32)
+                    gotbits = InStr(1, wline, "  [shntool]  ", CompareMethod.Binary)
+                    If gotbits > 0 Then
+                        cv_type = "s"
+                        fn = Mid(wline, 46, Len(wline) - 45)
+                    Else
+                        gotbits = InStr(1, wline, " [shntool] ", CompareMethod.Binary)
+                        If gotbits > 0 Then
+                            cv_type = "s"    ' best guess
+                            fn = Mid(wline, 44, Len(wline) - 43)
+                        Else
+                            ' With the checksum at column 1, 32 checksum characters plus two
+                            ' separators put the name at column 35. Otherwise the checksum is assumed
+                            ' to end the line after one space, so the last 33 characters are dropped.
+                            If i_start = 1 Then
+                                cv_type = "m"
+                                fn = Mid(wline, 35)
+                            Else
+                                cv_type = "f"
+                                fn = Mid(wline, 1, Len(wline) - 33)
+                            End If
+
+                        End If
+                    End If
+                    ' "flac" also matches ".flac". Any other ending, or a name shorter than four
+                    ' characters, skips the line without inserting.
+                    If Len(fn) < 4 Then Continue Do
+                    Select Case LCase(Mid(fn, Len(fn) - 3, 4))
+                        Case ".wav", "flac", ".shn"
+                        Case Else
+                            Continue Do
+                    End Select
+                    ' make up to 200 chars for fn
+                    fn = Mid(fn, 1, 200)
+                    If max_fn < Len(fn) Then
+                        max_fn = Len(fn)
+                    End If
+                    ' cs_cnt is counted before the insert, so rows whose insert fails still count. A
+                    ' failing insert, such as a rejected duplicate, is skipped silently and the loop
+                    ' moves on.
+                    cs_cnt = cs_cnt + 1
+
+                    Try
+                        lb_checksum1TableAdapter1.InsertQuery(cv_checksum, fn, cv_type, lb, xref)
+                    Catch ex As Exception
+                    End Try
                 End If
-                ' "flac" also matches ".flac". Any other ending skips the line without inserting.
-                Select Case LCase(Mid(fn, Len(fn) - 3, 4))
-                    Case ".wav", "flac", ".shn"
-                    Case Else
-                        Continue Do
-                End Select
-                ' make up to 200 chars for fn
-                fn = Mid(fn, 1, 200)
-                If max_fn < Len(fn) Then
-                    max_fn = Len(fn)
-                End If
-                ' cs_cnt is counted before the insert, so rows whose insert fails still count. A
-                ' failing insert, such as a rejected duplicate, is skipped silently and the loop
-                ' moves on.
-                cs_cnt = cs_cnt + 1
 
-                Try
-                    lb_checksum1TableAdapter1.InsertQuery(cv_checksum, fn, cv_type, lb, xref)
-                Catch ex As Exception
-                End Try
-            End If
+            Loop
 
-        Loop
-
-        reader.Close()
+        End Using
     End Function
     Sub parse_line(ByVal s As String, ByRef checksum As String, ByRef fn As String, ByRef type As String)
 

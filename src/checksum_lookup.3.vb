@@ -485,6 +485,7 @@ Partial Public Class checksum_lookup
                             End Select
                         Next
                     Catch ex As Exception
+                        file_lo = file_lo + ex.Message + vbCrLf
                     End Try
                     'queue up files in the subdirectories one level down
                     Try

@@ -157,7 +157,7 @@ Partial Public Class checksum_lookup
                 Case Else
                     ' if this is lb then disregard other checks on preceding chars
                     If last_db = "lb" Then
-                        If Mid(fld, pos_start_num - 2, 2) <> "LB" Then
+                        If pos_start_num < 3 OrElse Mid(fld, pos_start_num - 2, 2) <> "LB" Then
                             pos_start_num = 0
                         End If
                     Else
@@ -299,7 +299,7 @@ Partial Public Class checksum_lookup
                         ' delete existing xref if it was there and set to return it
                         If existing_xref > 0 Then
                             ' remove xref and number
-                            fld = Mid(fld, 1, xref_start - 1) + Replace(fld, existing_xref_text, "", xref_start, -1, CompareMethod.Binary)
+                            fld = Mid(fld, 1, xref_start - 1) + Replace(fld, existing_xref_text, "", xref_start, 1, CompareMethod.Binary)
                             ' remove -xref
                             fld = Mid(fld, 1, xref_start - 2) + Replace(fld, "-xref", "", xref_start - 1, -1, CompareMethod.Binary)
                         End If
@@ -307,7 +307,7 @@ Partial Public Class checksum_lookup
                         existing_id = Val(existing_id_text)
                         If existing_id_text > "" And pos_start_num > 0 Then
                             ' remove id number
-                            fld = Mid(fld, 1, pos_start_num - 1) + Replace(fld, existing_id_text, "", pos_start_num, -1, CompareMethod.Binary)
+                            fld = Mid(fld, 1, pos_start_num - 1) + Replace(fld, existing_id_text, "", pos_start_num, 1, CompareMethod.Binary)
                             ' remove -LB-
                             fld = Mid(fld, 1, pos_start_num - 5) + Replace(fld, "-LB-", "", pos_start_num - 4, -1, CompareMethod.Binary)
                             ' remove " LB-"
@@ -326,7 +326,7 @@ Partial Public Class checksum_lookup
                         ' delete existing xref if it was there
                         If existing_xref > 0 Then
                             ' remove xref and number
-                            fld = Mid(fld, 1, xref_start - 1) + Replace(fld, existing_xref_text, "", xref_start, -1, CompareMethod.Binary)
+                            fld = Mid(fld, 1, xref_start - 1) + Replace(fld, existing_xref_text, "", xref_start, 1, CompareMethod.Binary)
                             ' remove -xref
                             fld = Mid(fld, 1, xref_start - 2) + Replace(fld, "-xref", "", xref_start - 1, -1, CompareMethod.Binary)
                         End If
@@ -356,7 +356,7 @@ Partial Public Class checksum_lookup
                                     ' Replace with a start position returns only the text from
                                     ' that position on, so the part before it is added back with
                                     ' Mid.
-                                    fld = Mid(fld, 1, pos_start_num - 1) + Replace(fld, existing_id_text, "", pos_start_num, -1, CompareMethod.Binary)
+                                    fld = Mid(fld, 1, pos_start_num - 1) + Replace(fld, existing_id_text, "", pos_start_num, 1, CompareMethod.Binary)
                                     ' if there are two periods then remove one (rare case happens twice so far when the id is suffixed by a period, 7" single with a track number at the end i.e. ABC- another way to fix a similar issue is to disallow the id to be suffixed by period a bit more complicated - maybe do later if ever an issue
                                     fld = Mid(fld, 1, pos_start_num - 2) + Replace(fld, "..", ".", pos_start_num - 1, -1, CompareMethod.Binary)
                                 End If
@@ -514,6 +514,7 @@ Partial Public Class checksum_lookup
                     End Select
                 Next
             Catch ex As Exception
+                s = s + ex.Message + vbCrLf
             End Try
             ' do all others
             Try

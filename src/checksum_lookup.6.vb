@@ -261,113 +261,113 @@ Partial Public Class checksum_lookup
 
     End Sub
     Function process_etree(ByVal foundfile As String, ByVal lb As Integer, ByVal xref As Integer, ByVal lb_checksum2TableAdapter1 As checksum_lookup_DataDataSetTableAdapters.lb_checksum2TableAdapter) As Integer
-        Dim f1r As New System.IO.StreamReader(foundfile)
-        Dim start_line, j, c1, cnt_cs, position, liner, p, fn_start As Integer
-        Dim cs, csf, ft As String
-        start_line = 0
-
-        Do While f1r.EndOfStream = False
-            Dim lineOfText As String = f1r.ReadLine()
-            position = 0
-            cnt_cs = 0
-            c1 = 0
-            j = 0
+        Using f1r As New System.IO.StreamReader(foundfile)
+            Dim start_line, j, c1, cnt_cs, position, liner, p, fn_start As Integer
+            Dim cs, csf, ft As String
             start_line = 0
-            ' remove any shntool characters at start of line
-            p = 0
-            While p <> -1
-                ' A line that is empty, or becomes empty after stripping, ends reading of the
-                ' whole file and returns 0.
-                If lineOfText = "" Then Return 0
-                liner = Asc(Mid(lineOfText, 1, 1))
-                ' Characters outside codes 30-122 are stripped from both ends before the hex scan,
-                ' so braces, tildes and control characters at the edges are dropped.
-                If liner >= 30 And liner <= 122 Then ' ascii characters 30-122, remove chaging characters
-                    p = -1
-                Else
-                    lineOfText = Mid(lineOfText, 2, Len(lineOfText) - 1)
-                End If
-            End While
-            ' remove any shntool characters at end of line
 
-            p = 0
-            While p <> -1
-                If lineOfText = "" Then Exit Function
-                liner = Asc(Mid(lineOfText, Len(lineOfText), 1))
-                If liner >= 30 And liner <= 122 Then ' ascii characters 30-122, remove chaging characters
-                    p = -1
-                Else
-                    lineOfText = Mid(lineOfText, 1, Len(lineOfText) - 1)
-                End If
-            End While
-            For liner = 1 To Len(lineOfText)
-                Select Case Mid(lineOfText, liner, 1)
-                    Case "a" To "f"
-                    Case "0" To "9"
-                    Case Else
-                        cnt_cs = 0
-                        GoTo endloop1
-                End Select
-                cnt_cs = cnt_cs + 1
-                If cnt_cs = 1 Then c1 = liner
-                ' Stops at the first run of 32 consecutive lowercase hex characters, and c1 is
-                ' where that run starts. Uppercase A-F breaks a run, so uppercase checksums are
-                ' not found.
-                If cnt_cs = 32 Then j = -1
+            Do While f1r.EndOfStream = False
+                Dim lineOfText As String = f1r.ReadLine()
+                position = 0
+                cnt_cs = 0
+                c1 = 0
+                j = 0
+                start_line = 0
+                ' remove any shntool characters at start of line
+                p = 0
+                While p <> -1
+                    ' A line that is empty, or becomes empty after stripping, is skipped.
+                    If lineOfText = "" Then Continue Do
+                    liner = Asc(Mid(lineOfText, 1, 1))
+                    ' Characters outside codes 30-122 are stripped from both ends before the hex scan,
+                    ' so braces, tildes and control characters at the edges are dropped.
+                    If liner >= 30 And liner <= 122 Then ' ascii characters 30-122, remove chaging characters
+                        p = -1
+                    Else
+                        lineOfText = Mid(lineOfText, 2, Len(lineOfText) - 1)
+                    End If
+                End While
+                ' remove any shntool characters at end of line
+
+                p = 0
+                While p <> -1
+                    If lineOfText = "" Then Exit Function
+                    liner = Asc(Mid(lineOfText, Len(lineOfText), 1))
+                    If liner >= 30 And liner <= 122 Then ' ascii characters 30-122, remove chaging characters
+                        p = -1
+                    Else
+                        lineOfText = Mid(lineOfText, 1, Len(lineOfText) - 1)
+                    End If
+                End While
+                For liner = 1 To Len(lineOfText)
+                    Select Case Mid(lineOfText, liner, 1)
+                        Case "a" To "f"
+                        Case "0" To "9"
+                        Case Else
+                            cnt_cs = 0
+                            GoTo endloop1
+                    End Select
+                    cnt_cs = cnt_cs + 1
+                    If cnt_cs = 1 Then c1 = liner
+                    ' Stops at the first run of 32 consecutive lowercase hex characters, and c1 is
+                    ' where that run starts. Uppercase A-F breaks a run, so uppercase checksums are
+                    ' not found.
+                    If cnt_cs = 32 Then j = -1
 endloop1:
-                If j = -1 Then Exit For
-            Next liner
+                    If j = -1 Then Exit For
+                Next liner
 
 
-            If j = -1 Then
-                ft = ""
-                cs = Mid(lineOfText, c1, 32) ' get checksum
-                ' The filename offsets below assume fixed layouts. The two shntool forms start the
-                ' name at character 46 or 44. A line starting with the checksum starts it at 35,
-                ' after 32 hex characters and two spaces. Any other line takes everything before
-                ' its last 33 characters, so "t01.flac:" plus 32 hex characters gives "t01.flac".
-                fn_start = InStr(1, lineOfText, "  [shntool]  ") ' get filename 1
-                If fn_start > 0 Then
-                    csf = "s"
-                    ft = Mid(lineOfText, 46, Len(lineOfText) - 45)
-                Else
-                    ' another version for same checksumtool
-                    fn_start = InStr(1, lineOfText, " [shntool] ") ' get filename 2
+                If j = -1 Then
+                    ft = ""
+                    cs = Mid(lineOfText, c1, 32) ' get checksum
+                    ' The filename offsets below assume fixed layouts. The two shntool forms start the
+                    ' name at character 46 or 44. A line starting with the checksum starts it at 35,
+                    ' after 32 hex characters and two spaces. Any other line takes everything before
+                    ' its last 33 characters, so "t01.flac:" plus 32 hex characters gives "t01.flac".
+                    fn_start = InStr(1, lineOfText, "  [shntool]  ") ' get filename 1
                     If fn_start > 0 Then
                         csf = "s"
-                        ft = Mid(lineOfText, 44, Len(lineOfText) - 43)
-
+                        ft = Mid(lineOfText, 46, Len(lineOfText) - 45)
                     Else
-                        If c1 = 1 Then
-                            csf = "m"
-                            ft = Mid(lineOfText, 35, Len(lineOfText) - 34)
+                        ' another version for same checksumtool
+                        fn_start = InStr(1, lineOfText, " [shntool] ") ' get filename 2
+                        If fn_start > 0 Then
+                            csf = "s"
+                            ft = Mid(lineOfText, 44, Len(lineOfText) - 43)
+
                         Else
-                            csf = "f"
-                            ft = Mid(lineOfText, 1, Len(lineOfText) - 33)
+                            If c1 = 1 Then
+                                csf = "m"
+                                ft = Mid(lineOfText, 35)
+                            Else
+                                csf = "f"
+                                ft = Mid(lineOfText, 1, Len(lineOfText) - 33)
+                            End If
                         End If
                     End If
+                    ' Compares the last four characters, so "flac" matches ".flac". Lines naming other
+                    ' file types, or a name shorter than four characters, are skipped and not counted.
+                    If Len(ft) < 4 Then Continue Do
+                    Select Case LCase(Mid(ft, Len(ft) - 3, 4))
+                        Case ".wav", "flac", ".shn"
+                        Case Else
+                            Continue Do
+                    End Select
+                    ' Names are cut to 200 characters before max_fn is updated, so this path never
+                    ' pushes max_fn above 200.
+                    ft = Mid(ft, 1, 200) ' max 200 characters
+                    If max_fn < Len(ft) Then max_fn = Len(ft)
+                    ' Here cs_cnt is the form-level counter. It is raised before the insert, so it
+                    ' counts matched lines, including inserts that fail.
+                    cs_cnt = cs_cnt + 1
+                    Try
+                        lb_checksum2TableAdapter1.InsertQuery(cs, ft, csf, lb, xref)
+                    Catch ex As Exception
+                    End Try
                 End If
-                ' Compares the last four characters, so "flac" matches ".flac". Lines naming other
-                ' file types are skipped and not counted.
-                Select Case LCase(Mid(ft, Len(ft) - 3, 4))
-                    Case ".wav", "flac", ".shn"
-                    Case Else
-                        Continue Do
-                End Select
-                ' Names are cut to 200 characters before max_fn is updated, so this path never
-                ' pushes max_fn above 200.
-                ft = Mid(ft, 1, 200) ' max 200 characters
-                If max_fn < Len(ft) Then max_fn = Len(ft)
-                ' Here cs_cnt is the form-level counter. It is raised before the insert, so it
-                ' counts matched lines, including inserts that fail.
-                cs_cnt = cs_cnt + 1
-                Try
-                    lb_checksum2TableAdapter1.InsertQuery(cs, ft, csf, lb, xref)
-                Catch ex As Exception
-                End Try
-            End If
-        Loop
-        f1r.Close()
+            Loop
+        End Using
     End Function
 
 

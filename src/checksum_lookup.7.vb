@@ -653,12 +653,14 @@ Partial Public Class checksum_lookup
 
         ' The whole database at db_lb is repaired, and corrupted rows are recovered rather than
         ' dropped.
-        Dim en As New SqlCeEngine("Data Source = " & db_lb)
+        Try
+            Dim en As New SqlCeEngine("Data Source = " & db_lb)
 
-        ' Repair the database to be brought back to consistency
-        en.Repair(Nothing, RepairOption.RecoverCorruptedRows)
-
-        Cursor = Cursors.Default
+            ' Repair the database to be brought back to consistency
+            en.Repair(Nothing, RepairOption.RecoverCorruptedRows)
+        Finally
+            Cursor = Cursors.Default
+        End Try
 
     End Sub
 

@@ -28,6 +28,7 @@ Partial Public Class checksum_lookup
                 MessageBox.Show("Database verified ok")
             End If
         Catch ex As Exception
+            MsgBox("error in verify: " & ex.Message)
         End Try
         ' This sits after the Try so the cursor is restored even when an error was caught.
         Me.Cursor = Cursors.Default
@@ -45,6 +46,7 @@ Partial Public Class checksum_lookup
             mysqlce.Compact(Nothing)
             MessageBox.Show("Database is compacted")
         Catch ex As Exception
+            MsgBox("error in compact: " & ex.Message)
         End Try
         Me.Cursor = Cursors.Default
     End Sub
@@ -141,6 +143,7 @@ Partial Public Class checksum_lookup
             Next
             objWriter.Close()
         Catch ex As Exception
+            If objWriter IsNot Nothing Then objWriter.Close()
             MsgBox("error in batch load for dump to flat file: " & ex.Message)
         End Try
     End Sub

@@ -24,11 +24,19 @@ Public Class batch_tests
     <Fact>
     Public Sub process_lbdir_reads_the_shntool_checksum_first_and_checksum_last_lines()
         start(New Object()() {})
-        write_files(root, "list.txt", Join(New String() {cs(1) & "  [shntool]  t01.wav", cs(2) & " [shntool] t02.wav", cs(3) & "  t03.flac", _
+        write_files(root, "list.txt", Join(New String() {cs(7), cs(1) & "  [shntool]  t01.wav", cs(2) & " [shntool] t02.wav", cs(3) & "  t03.flac", _
             "t04.shn:" & cs(4), cs(5) & "  t05.mp3", cs(3) & "  t03.flac", "no checksum here.flac", UCase(cs(6)) & "  t06.flac"}, vbLf))
         f.process_lbdir(Path.Combine(root, "list.txt"), 300, 2, New Global.checksum_lookup.checksum_lookup_DataDataSetTableAdapters.lb_checksum1TableAdapter())
         Assert.Equal(New String() {cs(1) & "|t01.wav|s|300|2", cs(2) & "|t02.wav|s|300|2", cs(3) & "|t03.flac|m|300|2", cs(4) & "|t04.shn|f|300|2"}, _
             query(db_lb, "SELECT * FROM lb_checksum ORDER BY checksum").ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub process_etree_reads_on_past_a_blank_line()
+        start(New Object()() {})
+        write_files(root, "list.txt", Join(New String() {cs(1) & "  t01.flac", "", cs(2) & "  t02.flac"}, vbLf))
+        f.process_etree(Path.Combine(root, "list.txt"), 4567, 0, New Global.checksum_lookup.checksum_lookup_DataDataSetTableAdapters.lb_checksum2TableAdapter())
+        Assert.Equal(New String() {cs(1) & "|t01.flac|m|4567|0", cs(2) & "|t02.flac|m|4567|0"}, query(db_gd, "SELECT * FROM lb_checksum ORDER BY checksum").ToArray())
     End Sub
 
 End Class

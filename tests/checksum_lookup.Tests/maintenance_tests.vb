@@ -42,6 +42,15 @@ Public Class maintenance_tests
     End Sub
 
     <Fact>
+    Public Sub compact_reports_a_database_it_cannot_compact()
+        make_databases(rows)
+        File.WriteAllText(db_lb, "this is not a database")
+        f = start_form(boxes, DialogResult.OK, "cmdline_compact")
+        Assert.Equal(2, boxes.Count)
+        Assert.StartsWith("error in compact: ", boxes(1))
+    End Sub
+
+    <Fact>
     Public Sub delete_removes_every_row_of_that_lb_and_xref()
         start(rows, flags:=New String() {"delete_mode"})
         f.TabControl1.SelectedTab = f.TabPage2
