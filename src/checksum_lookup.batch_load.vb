@@ -5,8 +5,7 @@ Partial Public Class checksum_lookup
 
     'private
     Private Sub batch_load()
-        Dim f_fn$
-        Dim cnt_f, cnt_e, gotbits, xrefa As Integer
+        Dim cnt_f As Integer
         Dim cnterr As Integer = 0
         Dim len1 As Integer
         Dim filename_for_error As String
@@ -14,10 +13,6 @@ Partial Public Class checksum_lookup
         Me.Cursor = Cursors.WaitCursor
 
         Dim lb_checksum1TableAdapter1 As New checksum_lookup_DataDataSetTableAdapters.lb_checksum1TableAdapter
-
-
-        Dim objSc
-        objSc = CreateObject("Scripting.FileSystemObject")
 
         'for lbdir
         Try
@@ -38,7 +33,7 @@ Partial Public Class checksum_lookup
                     lb = Val(Mid(filename_for_error, 5, 5))
                     Dim xref As Integer = 0
 
-                    gotbits = process_lbdir(foundLBdir, lb, xref, lb_checksum1TableAdapter1)
+                    process_lbdir(foundLBdir, lb, xref, lb_checksum1TableAdapter1)
                 End If
             Next foundLBdir
         Catch ex As Exception
@@ -66,7 +61,7 @@ Partial Public Class checksum_lookup
                     ' 67890.
                     xref = Val(Mid(filename_for_error, 16, 5))
 
-                    gotbits = process_lbdir(foundLBdir, lb, xref, lb_checksum1TableAdapter1)
+                    process_lbdir(foundLBdir, lb, xref, lb_checksum1TableAdapter1)
                 End If
             Next foundLBdir
         Catch ex As Exception
@@ -82,7 +77,7 @@ Partial Public Class checksum_lookup
         If cnterr = 0 Then
             Try
 
-                Dim i, mode As Integer
+                Dim i As Integer
                 Dim ch As String
                 Dim txt, hline As String
 
@@ -121,11 +116,9 @@ Partial Public Class checksum_lookup
 
     Function process_lbdir(foundfile As String, lb As Integer, xref As Integer, lb_checksum1TableAdapter1 As checksum_lookup_DataDataSetTableAdapters.lb_checksum1TableAdapter) As Integer
 
-        Dim cv_checksum, cv_fn, cv_type As String
-        Dim cv_lb As Integer
-        Dim cv_xref As Int16
+        Dim cv_checksum, cv_type As String
 
-        Dim i_start, gotbits, cnt, max, getout, cnt2, cnt1 As Integer
+        Dim i_start, gotbits, cnt, getout, cnt2 As Integer
         Dim wline As String
         Dim fn As String
 
@@ -135,7 +128,6 @@ Partial Public Class checksum_lookup
             Do While reader.EndOfStream <> True
 
                 wline = reader.ReadLine
-                cnt1 = 0
                 cnt = 0
                 i_start = 0
                 getout = 0

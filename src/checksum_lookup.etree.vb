@@ -134,7 +134,6 @@ Partial Public Class checksum_lookup
 
         Dim sn As String = ""
 
-        Dim id_or_version(9) As Long
         For i = 0 To DataGridView1.Rows.Count - 1
             If DataGridView1.Rows(i).Cells(0).Value = "end of" And DataGridView1.Rows(i).Cells(1).Value = DataGridView3.Rows(row).Cells(1).Value Then
                 Exit For
@@ -347,9 +346,7 @@ Partial Public Class checksum_lookup
     ''' </summary>
     Private Sub lookup_all_etree_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lookup_all_etree.Click
 
-        Dim msg As String = ""
         Dim btn As MsgBoxResult
-        Dim url As String = ""
 
         etree_all_msg_cnt = ""
         etree_all_msg_all = ""

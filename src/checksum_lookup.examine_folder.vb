@@ -13,7 +13,6 @@ Partial Public Class checksum_lookup
         Dim digitcounter As Integer = 0
         Dim fix_string As String = ""
         Dim date_text As String
-        Dim builder As String
         Dim formats() As String
         Dim formats_pos As Integer
         Dim formats_max As Integer
@@ -24,8 +23,6 @@ Partial Public Class checksum_lookup
         Dim last_level_pos As Integer
         Dim existing_id_text As String = ""
         Dim existing_xref_text As String = ""
-        Dim fix_string_pos As Integer
-        Dim accepted_prev_char As String
         Dim xref_start As Integer = 0
         date_text = ""
         current_filename_ext = ""
@@ -439,11 +436,9 @@ Partial Public Class checksum_lookup
     Private Sub GetFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetFileToolStripMenuItem.Click
         Dim OpenFileDialog1 As New OpenFileDialog
         Dim s As String
-        Dim counter As Integer
         Dim counteradded As Integer
         Dim file_name As String
         s = ""
-        counter = 0
         counteradded = 0
         file_name = ""
 
@@ -475,18 +470,11 @@ Partial Public Class checksum_lookup
         Dim s As String
         Dim counter As Integer
         Dim counteradded As Integer
-        Dim file_name As String
         Dim folder_name As String
-        Dim folder_subs As String
-        Dim file_checked As String
         s = ""
         counter = 0
         counteradded = 0
-        file_name = ""
 
-
-
-        FolderBrowserDialog1.SelectedPath = getfilestart.Text
         If getfilestart.Text = "" Then
             FolderBrowserDialog1.SelectedPath = 0
         Else
@@ -494,9 +482,6 @@ Partial Public Class checksum_lookup
         End If
         If FolderBrowserDialog1.ShowDialog = DialogResult.OK Then
             folder_name = FolderBrowserDialog1.SelectedPath
-            counter = 0
-            Dim ownfile As String
-            Dim dirsource As String
             Dim ext_type As Integer
             ' do top folder files
             Try

@@ -9,7 +9,6 @@ Partial Public Class checksum_lookup
 
     Private Sub checksum_lookup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim parms As String
-        Dim myDomain As AppDomain
 
         ListBox2.Width = listbox2_width
         DataGridView1.Width = grid_width
@@ -49,8 +48,6 @@ Partial Public Class checksum_lookup
             End Select
         Next
 
-        myDomain = AppDomain.CurrentDomain
-
         If in_debug_mode = True Then
             work_folder = My.Settings.debug_folder
             If Not Directory.Exists(work_folder) Then work_folder = "c:\Users\homeuser\Documents\checksum_lookup"
@@ -73,7 +70,7 @@ Partial Public Class checksum_lookup
         db_lb = work_folder & "\" & db_lb
         db_gd = work_folder & "\" & db_gd
         ' Connection strings that use |DataDirectory| resolve against this folder.
-        myDomain.SetData("DataDirectory", work_folder & "\")
+        AppDomain.CurrentDomain.SetData("DataDirectory", work_folder & "\")
 
         ' Batch operations run before the database checks below, in this fixed order.
         If cmdline_batch = True Then batch_load()
@@ -212,7 +209,6 @@ Partial Public Class checksum_lookup
             Dim i As Integer
             Dim x As Integer
             Dim y As Integer
-            Dim z As Integer
             y = -1
             x = -1
             ' is there any text on the clipboard?
@@ -458,10 +454,7 @@ Partial Public Class checksum_lookup
         Dim filesAndFoldersDropped As String()
         Dim filesAndFolders As String
         Dim files_and_folders_n As String
-        Dim msg As String = ""
         Dim cnt_added As Integer = 0
-        Dim ignore_case_mode As Integer = 0
-        Dim last_item_in_listbox_cnt As Integer = ListBox2.Items.Count
         Dim i As Integer
         Dim folder_lvl_0 As String
         Dim file_in_folder_cnt As Integer

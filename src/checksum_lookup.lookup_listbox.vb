@@ -162,10 +162,8 @@ Partial Public Class checksum_lookup
 
         Dim err_list As String
         Dim thefile As String
-        Dim [continue] As Integer
         Dim file_cnt As Integer
         err_list = ""
-        [continue] = 0
         file_cnt = 0
         thefile = ""
         OpenFileDialog1.InitialDirectory = "c:\"
@@ -262,7 +260,7 @@ Partial Public Class checksum_lookup
                             ' new one begins. cnt_rows then becomes the index of the last filled
                             ' row, which is the start_row for the duplicate search in the next
                             ' group.
-                            add_reverse_lookup_rows(lb_checksum1TableAdapter1, lb_checksum2TableAdapter1, lb_datatable, cnt_rows.ToString, hold_group, tmp_group)
+                            add_reverse_lookup_rows(lb_checksum1TableAdapter1, lb_checksum2TableAdapter1, lb_datatable, cnt_rows, hold_group, tmp_group)
                             cnt_rows = DataGridView1.Rows.Count - 2
                         Else
                             DataGridView1.Rows.Add("start of", tmp_group, "", "", "", "", "", "")

@@ -15,13 +15,11 @@ Partial Public Class checksum_lookup
 
 
     Private Sub batch_verify()
-        Dim dlb As String                      'temp global to batch_ to hold the local DB name
         Dim mysqlce As SqlCeEngine           'used if needed
         If MsgBox("confirm verify of lb database: " & db_lb, vbOKCancel) = MsgBoxResult.Cancel Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         Try
-            dlb = db_lb                      'we do this so maniuplation does not mod the varibale essential for the conn str
-            mysqlce = New SqlCeEngine("Data Source = " & dlb)
+            mysqlce = New SqlCeEngine("Data Source = " & db_lb)
             If Not mysqlce.Verify() Then
                 MessageBox.Show("Database is corrupted.")
             Else
@@ -35,13 +33,11 @@ Partial Public Class checksum_lookup
     End Sub
 
     Private Sub batch_compact()
-        Dim dlb As String                      'temp global to batch_ to hold the local DB name
         Dim mysqlce As SqlCeEngine           'used if needed
         If MsgBox("confirm compact of lb database (BACKUP FIRST): " & db_lb, vbOKCancel) = MsgBoxResult.Cancel Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         Try
-            dlb = db_lb                      'we do this so maniuplation does not mod the varibale essential for the conn str
-            mysqlce = New SqlCeEngine("Data Source = " & dlb)
+            mysqlce = New SqlCeEngine("Data Source = " & db_lb)
             ' Passing Nothing compacts the database file in place rather than into a new file.
             mysqlce.Compact(Nothing)
             MessageBox.Show("Database is compacted")
@@ -82,10 +78,8 @@ Partial Public Class checksum_lookup
         Dim idx As Integer          'the index or key of the current row
         Dim old_id_num, old_xref As Long      'the old id of the current record here
         Dim z_path As String        'the folder nbame
-        Dim ient As Integer     'used to split full path to entry (ient=0) and rest of path entries - not currently used
         Dim folder_id_str As String           'the new id layer8 based on the id of the current row in the data grid view control - if change cell value to this if needed causes it to save as a record in a row array
         Dim new_folder_str As String
-        ient = 0                     'used to split full path to entry (ient=0) and rest of path entries - not currently used
         old_xref = 0
         old_id_num = 0
         Try

@@ -262,17 +262,13 @@ Partial Public Class checksum_lookup
     End Sub
     Function process_etree(ByVal foundfile As String, ByVal lb As Integer, ByVal xref As Integer, ByVal lb_checksum2TableAdapter1 As checksum_lookup_DataDataSetTableAdapters.lb_checksum2TableAdapter) As Integer
         Using f1r As New System.IO.StreamReader(foundfile)
-            Dim start_line, j, c1, cnt_cs, position, liner, p, fn_start As Integer
+            Dim j, c1, cnt_cs, liner, p, fn_start As Integer
             Dim cs, csf, ft As String
-            start_line = 0
-
             Do While f1r.EndOfStream = False
                 Dim lineOfText As String = f1r.ReadLine()
-                position = 0
                 cnt_cs = 0
                 c1 = 0
                 j = 0
-                start_line = 0
                 ' remove any shntool characters at start of line
                 p = 0
                 While p <> -1
