@@ -54,10 +54,10 @@ Partial Public Class checksum_lookup
     End Sub
     Public Sub set_database_character()
         If select_db_lb.Checked = True Then
-            Me.Text = "Checksum Lookup - LB"
+            Me.Text = caption_prefix & "LB"
             LookupChecksumAtEtreeToolStripMenuItem.Visible = False
         Else
-            Me.Text = "Checksum Lookup - GD"
+            Me.Text = caption_prefix & "GD"
             LookupChecksumAtEtreeToolStripMenuItem.Visible = True
         End If
 

@@ -97,7 +97,7 @@ Partial Public Class checksum_lookup
             select_db_lb.Checked = False
             lookup_from_clipboard.Enabled = False
             lookup_from_files.Enabled = False
-            Me.Text = "Checksum Lookup - NO DATABASE FOUND"
+            Me.Text = caption_prefix & "NO DATABASE FOUND"
             last_id.Text = "NO DATABASE FOUND"
             MsgBox("could not find either database so lookups are disabled:" & vbCrLf & db_lb & vbCrLf & db_gd)
         End If

@@ -49,13 +49,12 @@ Partial Public Class checksum_lookup
 
     Public Function is_mcs_gen_file(ByVal ff As String) As Long
         is_mcs_gen_file = 0
-        ' The suffix is 16 characters long. A shorter name cannot match, and it would give Mid a
-        ' start below 1.
-        If Len(ff) >= 16 Then
-            ' Mid is 1-based, so a start of Len(ff) - 15 takes the last 16 characters. For
+        ' A name shorter than the suffix cannot match, and it would give Mid a start below 1.
+        If Len(ff) >= Len(mc_suffix) Then
+            ' Mid is 1-based, so this takes the last Len(mc_suffix) characters. For
             ' "a_mychecksums.txt" (17 characters) that is position 2 onward. The result is -1
             ' (True) on a match and 0 otherwise.
-            If Mid(ff, Len(ff) - 15, 16) = mc_suffix Then 'this is an suffix match test with file length check
+            If Mid(ff, Len(ff) - Len(mc_suffix) + 1, Len(mc_suffix)) = mc_suffix Then 'this is an suffix match test with file length check
                 is_mcs_gen_file = -1 'this is my initiated local file web lookup mcs output - may need to move to base04
             End If
         End If

@@ -244,9 +244,9 @@ Partial Public Class checksum_lookup
         LookupChecksumAtEtreeToolStripMenuItem.Visible = False
         lookup_all_etree_GroupBox.Visible = False
         If select_db_lb.Checked Then
-            Me.Text = "Checksum Lookup - LB"
+            Me.Text = caption_prefix & "LB"
         ElseIf select_db_gd.Checked Then
-            Me.Text = "Checksum Lookup - GD"
+            Me.Text = caption_prefix & "GD"
             LookupChecksumAtEtreeToolStripMenuItem.Visible = True
             lookup_all_etree_GroupBox.Visible = True
             lookup_all_etree_cancel.Enabled = False
@@ -450,7 +450,7 @@ endloop1:
         If last_db = "gd" Then
             If Val(id) > 0 Then
                 ' "#" gives the id without leading zeros or decimals, e.g. 12345.
-                Process.Start("http://db.etreedb.org/shninfo_detail.php?shnid=" & Format(Val(id), "#"), 1)
+                Process.Start(etree_shn_page & Format(Val(id), "#"), 1)
             Else
                 ' With no id, only a full 32-character checksum is looked up.
                 If Len(checksum) = 32 Then
