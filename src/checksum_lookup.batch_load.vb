@@ -118,7 +118,7 @@ Partial Public Class checksum_lookup
 
         Dim cv_checksum, cv_type As String
 
-        Dim i_start, gotbits, cnt, getout, cnt2 As Integer
+        Dim i_start, shntool_pos, cnt, getout, cnt2 As Integer
         Dim wline As String
         Dim fn As String
 
@@ -153,13 +153,13 @@ continue1:
                 If getout = -1 Then
                     fn = ""
                     cv_checksum = Mid(wline, i_start, 32)
-                    gotbits = InStr(1, wline, "  [shntool]  ", CompareMethod.Binary)
-                    If gotbits > 0 Then
+                    shntool_pos = InStr(1, wline, "  [shntool]  ", CompareMethod.Binary)
+                    If shntool_pos > 0 Then
                         cv_type = "s"
                         fn = Mid(wline, 46, Len(wline) - 45)
                     Else
-                        gotbits = InStr(1, wline, " [shntool] ", CompareMethod.Binary)
-                        If gotbits > 0 Then
+                        shntool_pos = InStr(1, wline, " [shntool] ", CompareMethod.Binary)
+                        If shntool_pos > 0 Then
                             cv_type = "s"    ' best guess
                             fn = Mid(wline, 44, Len(wline) - 43)
                         Else
@@ -272,14 +272,14 @@ gotcs:
         If linea = -1 Then
             fn = ""
             checksum = Mid(s, i_start, 32)
-            Dim gotbits As Integer
-            gotbits = InStr(1, s, "  [shntool]  ", CompareMethod.Binary)
-            If gotbits > 0 Then
+            Dim shntool_pos As Integer
+            shntool_pos = InStr(1, s, "  [shntool]  ", CompareMethod.Binary)
+            If shntool_pos > 0 Then
                 type = "s"
                 fn = Mid(s, 46, Len(s) - 45)
             Else
-                gotbits = InStr(1, s, " [shntool] ", CompareMethod.Binary)
-                If gotbits > 0 Then
+                shntool_pos = InStr(1, s, " [shntool] ", CompareMethod.Binary)
+                If shntool_pos > 0 Then
                     type = "s"    ' best guess
                     fn = Mid(s, 44, Len(s) - 43)
                 Else
@@ -311,8 +311,8 @@ gotcs:
                     Case ".wav"
                         ' A .wav line is accepted only when "shntool" appears anywhere in it; flac
                         ' and shn need no tag.
-                        gotbits = InStr(1, s, "shntool", CompareMethod.Binary)
-                        If gotbits > 0 Then
+                        shntool_pos = InStr(1, s, "shntool", CompareMethod.Binary)
+                        If shntool_pos > 0 Then
                             fn = Mid(fn, 1, 200)
                             If max_fn < Len(fn) Then
                                 max_fn = Len(fn)

@@ -108,31 +108,31 @@ Partial Public Class checksum_lookup
     ''' </summary>
     Public Sub LookupChecksumAtEtree(ByVal row As Integer, ByRef msg As String, ByRef multiple As Integer, ByRef url As String)
 
-        Dim sfolder As String
-        Dim sfolder2 As String
+        Dim checksum_ffp As String
+        Dim checksum_second As String
 
-        Dim saved_id_number As Long
-        Dim saved_id_version As Long
-        Dim ck As String
+        Dim existing_id As Long
+        Dim existing_xref As Long
+        Dim id As String
         Dim filename As String
 
-        Dim sfolder_last As String
-        Dim saved_filename_last As String
+        Dim checksum_md5 As String
+        Dim folder_name As String
 
         filename = ""
-        saved_filename_last = ""
+        folder_name = ""
 
         Dim start_of_group As Integer = 0
 
-        sfolder = ""
-        sfolder2 = ""
-        sfolder_last = ""
+        checksum_ffp = ""
+        checksum_second = ""
+        checksum_md5 = ""
         Dim i As Integer
-        Dim s As String = ""
+        Dim checksum As String = ""
 
-        Dim s1 As String = ""
+        Dim page_text As String = ""
 
-        Dim sn As String = ""
+        Dim response_url As String = ""
 
         For i = 0 To DataGridView1.Rows.Count - 1
             If DataGridView1.Rows(i).Cells(0).Value = "end of" And DataGridView1.Rows(i).Cells(1).Value = DataGridView3.Rows(row).Cells(1).Value Then
@@ -152,9 +152,9 @@ Partial Public Class checksum_lookup
                     filename = DataGridView1.Rows(i).Cells(1).Value
                     Select Case DataGridView1.Rows(i).Cells(2).Value
                         Case "m"
-                            sfolder_last = DataGridView1.Rows(i).Cells(0).Value
+                            checksum_md5 = DataGridView1.Rows(i).Cells(0).Value
                         Case Else
-                            sfolder = DataGridView1.Rows(i).Cells(0).Value
+                            checksum_ffp = DataGridView1.Rows(i).Cells(0).Value
                     End Select
                 End If
             End If
@@ -163,25 +163,25 @@ Partial Public Class checksum_lookup
 
         ' A non-"m" value is tried first. The "m" value is then either the fallback second lookup
         ' or, when it is the only one, the first lookup.
-        If sfolder > "" Then
-            s = sfolder
-            If sfolder_last > "" Then
-                sfolder2 = sfolder_last
+        If checksum_ffp > "" Then
+            checksum = checksum_ffp
+            If checksum_md5 > "" Then
+                checksum_second = checksum_md5
             End If
         Else
-            If sfolder_last > "" Then
-                s = sfolder_last
+            If checksum_md5 > "" Then
+                checksum = checksum_md5
             End If
         End If
 
-        If s = "" Then
+        If checksum = "" Then
             msg = "folder does not have a checksum to lookup"
             Return
         End If
 
-        url = My.Settings.etree_md5_lookup & s
+        url = My.Settings.etree_md5_lookup & checksum
 
-        web_checksum_etree_lookup(url, sn, s1, msg)
+        web_checksum_etree_lookup(url, response_url, page_text, msg)
 
         If msg > "" Then
             Return
@@ -197,15 +197,15 @@ Partial Public Class checksum_lookup
         ' ResponseUri holds the final address after redirects. If it still equals the request url,
         ' no redirect to a single id happened, so the page is either "no sources" or a list of
         ' several.
-        If sn = url Then
-            m = InStr(1, s1, "No sources found with that checksum")
+        If response_url = url Then
+            m = InStr(1, page_text, "No sources found with that checksum")
             If m > 0 Then
-                ' The second checksum is tried only when the first found nothing. s1 is cleared
-                ' because the lookup appends to it.
-                If sfolder2 > "" Then
-                    url = My.Settings.etree_md5_lookup & sfolder2
-                    s1 = ""
-                    web_checksum_etree_lookup(url, sn, s1, msg)
+                ' The second checksum is tried only when the first found nothing. page_text is
+                ' cleared because the lookup appends to it.
+                If checksum_second > "" Then
+                    url = My.Settings.etree_md5_lookup & checksum_second
+                    page_text = ""
+                    web_checksum_etree_lookup(url, response_url, page_text, msg)
                     If msg > "" Then
                         Return
                     End If
@@ -213,49 +213,46 @@ Partial Public Class checksum_lookup
             End If
         End If
 
-        If sn = url Then
-            m = InStr(1, s1, "No sources found with that checksum")
+        If response_url = url Then
+            m = InStr(1, page_text, "No sources found with that checksum")
             If m > 0 Then
-                msg = "No sources found (checksum, filename):" & vbNewLine & "(" & s & ", " & filename & ")"
+                msg = "No sources found (checksum, filename):" & vbNewLine & "(" & checksum & ", " & filename & ")"
                 Return
             Else
                 multiple = -1
-                msg = "multiple shnids found for (checksum, filename):" & vbNewLine & "(" & s & ", " & filename & ")"
+                msg = "multiple shnids found for (checksum, filename):" & vbNewLine & "(" & checksum & ", " & filename & ")"
                 Return
             End If
         End If
 
         ' The id is the text after "=" or, failing that, after the last "/". For example,
         ' "...?shnid=12345" gives "12345".
-        m = InStr(1, sn, "=")
+        m = InStr(1, response_url, "=")
         If m = 0 Then
-            m = InStrRev(sn, "/")
+            m = InStrRev(response_url, "/")
         End If
 
-        Dim num As String
-        num = Mid(sn, m + 1, Len(sn) - m)
+        id = Mid(response_url, m + 1, Len(response_url) - m)
 
-        saved_id_number = 0
-        saved_id_version = 0
+        existing_id = 0
+        existing_xref = 0
 
-        saved_filename_last = DataGridView3.Rows(row).Cells(2).Value
+        folder_name = DataGridView3.Rows(row).Cells(2).Value
 
-        ck = num
-        ' s is reused here as the version passed to examine_folder, as "0".
-        s = 0
-        filename = examine_folder(saved_filename_last, saved_id_number, saved_id_version, ck, s, -1)
+        ' etree ids have no xref, so examine_folder is passed "0".
+        filename = examine_folder(folder_name, existing_id, existing_xref, id, "0", -1)
 
-        If saved_id_number > 0 And saved_id_number = Val(ck) And saved_id_version = Val(s) Then
+        If existing_id > 0 And existing_id = Val(id) And existing_xref = 0 Then
             msg = "folder has this id already"
         End If
 
-        If saved_id_number > 0 And (saved_id_number <> Val(ck) Or saved_id_version <> Val(s)) Then
+        If existing_id > 0 And (existing_id <> Val(id) Or existing_xref <> 0) Then
             DataGridView3.Rows(row).Cells(3).Value = filename
             DataGridView3.Rows(row).Cells(0).Value = True
             msg = "changing id to this one"
         End If
 
-        If saved_id_number = 0 Then
+        If existing_id = 0 Then
             DataGridView3.Rows(row).Cells(3).Value = filename
             DataGridView3.Rows(row).Cells(0).Value = True
             msg = "id found"
@@ -271,11 +268,11 @@ Partial Public Class checksum_lookup
 
     End Sub
     ''' <summary>
-    ''' Returns the final response address in s and appends the page text to s1. The caller must
-    ''' clear s1 between calls. Any exception yields a fixed msg text that Timer1_Tick matches
-    ''' exactly.
+    ''' Returns the final response address in response_url and appends the page text to
+    ''' page_text. The caller must clear page_text between calls. Any exception yields a fixed msg
+    ''' text that Timer1_Tick matches exactly.
     ''' </summary>
-    Public Sub web_checksum_etree_lookup(ByVal url As String, ByRef s As String, ByRef s1 As String, ByRef msg As String)
+    Public Sub web_checksum_etree_lookup(ByVal url As String, ByRef response_url As String, ByRef page_text As String, ByRef msg As String)
 
         Try
             Dim request As System.Net.WebRequest
@@ -283,7 +280,7 @@ Partial Public Class checksum_lookup
 
             Dim response As System.Net.WebResponse
             response = request.GetResponse()
-            s = response.ResponseUri.OriginalString
+            response_url = response.ResponseUri.OriginalString
 
             Dim s_data As Stream
             s_data = response.GetResponseStream()
@@ -294,14 +291,14 @@ Partial Public Class checksum_lookup
             Dim reader As New StreamReader(s_data, enc)
 
             Dim cbuffer(256) As Char
-            Dim [cbyte] As Integer
+            Dim chars_read As Integer
             ' The text is read in 256-character chunks until Read returns 0.
-            [cbyte] = reader.Read(cbuffer, 0, 256)
+            chars_read = reader.Read(cbuffer, 0, 256)
             Dim sbuffer As String
-            Do While [cbyte] > 0
-                sbuffer = New String(cbuffer, 0, [cbyte])
-                s1 = s1 & sbuffer
-                [cbyte] = reader.Read(cbuffer, 0, 256)
+            Do While chars_read > 0
+                sbuffer = New String(cbuffer, 0, chars_read)
+                page_text = page_text & sbuffer
+                chars_read = reader.Read(cbuffer, 0, 256)
             Loop
 
             reader.Close()
@@ -452,12 +449,12 @@ Partial Public Class checksum_lookup
             Dim i As Integer = 0
             Dim j As Integer = 0
 
-            Dim saved_id_number As Long = 0
-            Dim saved_id_version As Long = 0
-            Dim saved_filename As String
+            Dim existing_id As Long = 0
+            Dim existing_xref As Long = 0
+            Dim folder_name As String
 
-            Dim ck As String
-            Dim c As String
+            Dim id As String
+            Dim xref As String
             Dim filename As String
 
             If Val(DataGridView1.CurrentRow.Cells(6).Value) = 0 Then
@@ -500,16 +497,16 @@ Partial Public Class checksum_lookup
                     Return
             End Select
 
-            saved_filename = DataGridView3.Rows(j).Cells(2).Value
+            folder_name = DataGridView3.Rows(j).Cells(2).Value
 
-            ck = DataGridView1.CurrentRow.Cells(6).Value
-            c = DataGridView1.CurrentRow.Cells(7).Value
+            id = DataGridView1.CurrentRow.Cells(6).Value
+            xref = DataGridView1.CurrentRow.Cells(7).Value
 
-            filename = examine_folder(saved_filename, saved_id_number, saved_id_version, ck, c, -1)
+            filename = examine_folder(folder_name, existing_id, existing_xref, id, xref, -1)
 
-            ' When the folder already has this id and version, any proposed name is cleared and
+            ' When the folder already has this id and xref, any proposed name is cleared and
             ' the row is unmarked.
-            If saved_id_number > 0 And saved_id_number = Val(ck) And saved_id_version = Val(c) Then
+            If existing_id > 0 And existing_id = Val(id) And existing_xref = Val(xref) Then
                 DataGridView3.Rows(j).Cells(3).Value = ""
                 DataGridView3.Rows(j).Cells(0).Value = False
                 MsgBox("folder has this id already")
@@ -518,7 +515,7 @@ Partial Public Class checksum_lookup
             DataGridView3.Rows(j).Cells(3).Value = filename
             DataGridView3.Rows(j).Cells(0).Value = True
 
-            If saved_id_number > 0 And (saved_id_number <> Val(ck) Or saved_id_version <> Val(c)) Then
+            If existing_id > 0 And (existing_id <> Val(id) Or existing_xref <> Val(xref)) Then
                 MsgBox("changing id to this one for new folder name")
                 Return
             End If

@@ -482,15 +482,15 @@ Partial Public Class checksum_lookup
         End If
         If FolderBrowserDialog1.ShowDialog = DialogResult.OK Then
             folder_name = FolderBrowserDialog1.SelectedPath
-            Dim ext_type As Integer
+            Dim dot_pos As Integer
             ' do top folder files
             Try
                 For Each foundFile As String In My.Computer.FileSystem.GetFiles(folder_name)
                     ' With no dot, InStrRev gives 0 and the whole path is compared, so the file is
                     ' not picked. A dot in a folder name only matches if the text after it is one
                     ' of these extensions.
-                    ext_type = InStrRev(foundFile, ".")
-                    Select Case LCase(Mid(foundFile, ext_type + 1, Len(foundFile) - ext_type))
+                    dot_pos = InStrRev(foundFile, ".")
+                    Select Case LCase(Mid(foundFile, dot_pos + 1, Len(foundFile) - dot_pos))
                         Case "md5", "st5", "ffp", "nfo", "txt"
                             ' Files from the top folder and from subfolders are all passed the
                             ' chosen top folder, not their own folder.
@@ -509,8 +509,8 @@ Partial Public Class checksum_lookup
                         ' A subfolder that fails to list is skipped and the next one is tried; a
                         ' failure listing the top folder's subfolders skips them all.
                         For Each foundFile As String In My.Computer.FileSystem.GetFiles(foundFiledir)
-                            ext_type = InStrRev(foundFile, ".")
-                            Select Case LCase(Mid(foundFile, ext_type + 1, Len(foundFile) - ext_type))
+                            dot_pos = InStrRev(foundFile, ".")
+                            Select Case LCase(Mid(foundFile, dot_pos + 1, Len(foundFile) - dot_pos))
                                 Case "md5", "st5", "ffp", "nfo", "txt"
                                     filter_listbox2_file(foundFile, counteradded, s, folder_name)
                                     counter = counter + 1

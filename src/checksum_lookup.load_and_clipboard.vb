@@ -178,10 +178,10 @@ Partial Public Class checksum_lookup
         Dim tdbadapter_gd As checksum_lookup_DataDataSetTableAdapters.lb_checksum2TableAdapter
         Dim lb_checksumDataTable As DataTable
         Dim cb_data As IDataObject
-        Dim state As String
         Dim checksum As String
-        Dim rel_file_name As String
-        Dim filedata As String
+        Dim fn As String
+        Dim row_type As String
+        Dim tmp_line As String
 
         Try
             ' The cursor is reset after the outer Try, so it returns to normal even after an
@@ -203,9 +203,9 @@ Partial Public Class checksum_lookup
             cnt_m_xref = 0
             cnt_m_missing = 0
             cnt_m_dup = 0
-            state = ""
             checksum = ""
-            rel_file_name = ""
+            fn = ""
+            row_type = ""
             Dim i As Integer
             Dim x As Integer
             Dim y As Integer
@@ -264,27 +264,27 @@ Partial Public Class checksum_lookup
                         ' once.
                         If effective_crlf_len = 0 Then
                             y = 0
-                            filedata = rawdata
+                            tmp_line = rawdata
                         Else
                             y = InStr(x + effective_crlf_len, rawdata, effective_crlf)
                             If y > 0 Then
                                 ' The line runs from just past the previous separator up to the
                                 ' next one. For "ab" & vbCrLf & "cd": y = 3, Mid(rawdata, 1, 3 -
                                 ' (-1) - 2) = "ab", then x = 3.
-                                filedata = RTrim(LTrim(Mid(rawdata, x + effective_crlf_len, y - x - effective_crlf_len)))
+                                tmp_line = RTrim(LTrim(Mid(rawdata, x + effective_crlf_len, y - x - effective_crlf_len)))
                                 x = y
                             Else
                                 ' The last line has no separator after it, so it is taken to the
                                 ' end of the text. In the same example: Mid(rawdata, 5, 6 - 3 - 1)
                                 ' = "cd", and y = 0 ends the loop.
-                                filedata = RTrim(LTrim(Mid(rawdata, x + effective_crlf_len, Len(rawdata) - x - (effective_crlf_len - 1))))
+                                tmp_line = RTrim(LTrim(Mid(rawdata, x + effective_crlf_len, Len(rawdata) - x - (effective_crlf_len - 1))))
                             End If
                         End If
-                        ' Empty lines and lines that parse to no state are ignored.
-                        If filedata > "" Then
-                            parse_line(filedata, state, checksum, rel_file_name)
-                            If state > "" Then
-                                process_checksum(state, checksum, rel_file_name, tdbadapter_lb, tdbadapter_gd, lb_checksumDataTable, 0)
+                        ' Empty lines and lines that parse to no checksum are ignored.
+                        If tmp_line > "" Then
+                            parse_line(tmp_line, checksum, fn, row_type)
+                            If checksum > "" Then
+                                process_checksum(checksum, fn, row_type, tdbadapter_lb, tdbadapter_gd, lb_checksumDataTable, 0)
                             End If
                         End If
                     End While

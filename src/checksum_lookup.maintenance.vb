@@ -76,7 +76,7 @@ Partial Public Class checksum_lookup
     Public Sub calc_new_foldername(ByVal ovr As Integer)
         Dim idx As Integer          'the index or key of the current row
         Dim old_id_num, old_xref As Long      'the old id of the current record here
-        Dim z_path As String        'the folder nbame
+        Dim folder_name As String
         Dim folder_id_str As String           'the new id layer8 based on the id of the current row in the data grid view control - if change cell value to this if needed causes it to save as a record in a row array
         Dim new_folder_str As String
         old_xref = 0
@@ -95,10 +95,10 @@ Partial Public Class checksum_lookup
                 MsgBox("the current row reason must be (folder has different id) to calculate a new foldername from here")
                 Exit Sub
             End If
-            z_path = DataGridView3.Rows(idx).Cells(2).Value
+            folder_name = DataGridView3.Rows(idx).Cells(2).Value
             folder_id_str = DataGridView3.CurrentRow.Cells(4).Value
             Dim folder_xref_num As String = DataGridView3.CurrentRow.Cells(5).Value
-            new_folder_str = examine_folder(z_path, old_id_num, old_xref, folder_id_str, folder_xref_num, ovr)
+            new_folder_str = examine_folder(folder_name, old_id_num, old_xref, folder_id_str, folder_xref_num, ovr)
             ' Only when examine_folder reports a positive id whose id and xref both equal this
             ' row's values is the proposal dropped. The row is left blank and unticked instead.
             If old_id_num > 0 And old_id_num = Val(folder_id_str) And old_xref = Val(folder_xref_num) Then
@@ -120,18 +120,18 @@ Partial Public Class checksum_lookup
         Dim outstr As String = ""   'what to write into the flat tile in tsv (Tab delimited) format to import into spreadsheets
         Dim objWriter As StreamWriter           'write to the file
         Dim lb_checksum_tableAdapter As checksum_lookup_DataDataSetTableAdapters.lb_checksum1TableAdapter
-        Dim mychecksum_TicketTable As DataTable
+        Dim lb_checksum_table As DataTable
 
         Try
             flat_file_name = work_folder & "\Checksum_Lookup_lb_flat_file.txt"
             objWriter = System.IO.File.CreateText(flat_file_name)      'this replaces existing file of this name
             lb_checksum_tableAdapter = New checksum_lookup_DataDataSetTableAdapters.lb_checksum1TableAdapter
-            mychecksum_TicketTable = lb_checksum_tableAdapter.GetData
-            For idx = 0 To mychecksum_TicketTable.Rows.Count - 1
+            lb_checksum_table = lb_checksum_tableAdapter.GetData
+            For idx = 0 To lb_checksum_table.Rows.Count - 1
                 ' Only the first five columns are written, one record per line with tabs between
                 ' them and no header row.
-                outstr = mychecksum_TicketTable.Rows(idx).Item(0).ToString & vbTab & mychecksum_TicketTable.Rows(idx).Item(1).ToString _
-                & vbTab & mychecksum_TicketTable.Rows(idx).Item(2).ToString & vbTab & mychecksum_TicketTable.Rows(idx).Item(3).ToString & vbTab & mychecksum_TicketTable.Rows(idx).Item(4).ToString
+                outstr = lb_checksum_table.Rows(idx).Item(0).ToString & vbTab & lb_checksum_table.Rows(idx).Item(1).ToString _
+                & vbTab & lb_checksum_table.Rows(idx).Item(2).ToString & vbTab & lb_checksum_table.Rows(idx).Item(3).ToString & vbTab & lb_checksum_table.Rows(idx).Item(4).ToString
                 objWriter.WriteLine(outstr)
             Next
             objWriter.Close()

@@ -190,7 +190,7 @@ Partial Public Class checksum_lookup
     End Sub
 
     Private Sub cancelsettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cancelsettings.Click
-        Load_settings()
+        load_settings()
     End Sub
 
     Private Sub savetofile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles savetofile.Click
@@ -377,37 +377,37 @@ endloop1:
 
     Private Sub rename_folders_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rename_folders.Click
         Dim newfn As String
-        Dim i, j, cnt1, cnt2, cnt3 As Integer
+        Dim i, j, cnt_marked, cnt_failed, cnt_renamed As Integer
         Dim rf_msg As String = ""
-        cnt1 = 0
-        cnt2 = 0
-        cnt3 = 0
+        cnt_marked = 0
+        cnt_failed = 0
+        cnt_renamed = 0
         For i = 0 To DataGridView3.Rows.Count - 1
             If DataGridView3.Rows(i).Cells(0).Value <> 0 Then
                 If DataGridView3.Rows(i).Cells(2).Value > "" Then
-                    cnt1 = cnt1 + 1
+                    cnt_marked = cnt_marked + 1
                     ' Every marked row is checked before anything is renamed, so one missing
                     ' folder stops the whole batch.
                     If Not IO.Directory.Exists(DataGridView3.Rows(i).Cells(1).Value) Then
-                        cnt2 = cnt2 + 1
+                        cnt_failed = cnt_failed + 1
                         rf_msg = rf_msg + vbCrLf + DataGridView3.Rows(i).Cells(1).Value
                     End If
                 End If
             End If
         Next i
-        If cnt2 > 0 Then
-            MsgBox("Cannot run folder rename as " & Format(cnt2, "0") & " out of " & Format(cnt1, "0") & " have been renamed already, moved, or deleted:" & rf_msg)
+        If cnt_failed > 0 Then
+            MsgBox("Cannot run folder rename as " & Format(cnt_failed, "0") & " out of " & Format(cnt_marked, "0") & " have been renamed already, moved, or deleted:" & rf_msg)
             Exit Sub
         End If
 
-        If MsgBox("Confirm folder rename " & Format(cnt1, "0") & " out of " & Format(DataGridView3.Rows.Count - 1, "0"), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+        If MsgBox("Confirm folder rename " & Format(cnt_marked, "0") & " out of " & Format(DataGridView3.Rows.Count - 1, "0"), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
 
 
             For i = 0 To DataGridView3.Rows.Count - 1
                 If DataGridView3.Rows(i).Cells(0).Value <> 0 Then
                     If DataGridView3.Rows(i).Cells(3).Value > "" Then
                         If Not IO.Directory.Exists(DataGridView3.Rows(i).Cells(1).Value) Then
-                            cnt2 = cnt2 + 1
+                            cnt_failed = cnt_failed + 1
                             rf_msg = rf_msg + vbCrLf + "not found: " + DataGridView3.Rows(i).Cells(1).Value
                         End If
                         Try
@@ -418,19 +418,19 @@ endloop1:
                             ' Directory.Move throws if the target exists or the source is in use.
                             ' The error is recorded for that row and the loop goes on.
                             IO.Directory.Move(DataGridView3.Rows(i).Cells(1).Value, newfn)
-                            cnt3 = cnt3 + 1
+                            cnt_renamed = cnt_renamed + 1
                         Catch ex As Exception
-                            cnt2 = cnt2 + 1
+                            cnt_failed = cnt_failed + 1
                             rf_msg = rf_msg + vbCrLf + "rename error: " + ex.Message + " for: " + vbCrLf + DataGridView3.Rows(i).Cells(1).Value
                         End Try
                     Else
-                        cnt2 = cnt2 + 1
+                        cnt_failed = cnt_failed + 1
                         rf_msg = rf_msg + vbCrLf + "nothing to rename to for: " + vbCrLf + DataGridView3.Rows(i).Cells(1).Value
 
                     End If
                 End If
             Next i
-            MsgBox("Renamed " & Format(cnt3, "0") & " out of " & Format(cnt1, "0") & rf_msg)
+            MsgBox("Renamed " & Format(cnt_renamed, "0") & " out of " & Format(cnt_marked, "0") & rf_msg)
         End If
     End Sub
 
