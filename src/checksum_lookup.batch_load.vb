@@ -118,7 +118,7 @@ Partial Public Class checksum_lookup
 
         Dim cv_checksum, cv_type As String
 
-        Dim i_start, shntool_pos, cnt, getout, cnt2 As Integer
+        Dim i_start, shntool_pos, cnt, getout, i As Integer
         Dim wline As String
         Dim fn As String
 
@@ -131,9 +131,9 @@ Partial Public Class checksum_lookup
                 cnt = 0
                 i_start = 0
                 getout = 0
-                For cnt2 = 1 To Len(wline)
+                For i = 1 To Len(wline)
                     Dim q1 As String
-                    q1 = Mid(wline, cnt2, 1)
+                    q1 = Mid(wline, i, 1)
                     ' Only lowercase hex counts here. The first run of 32 such characters wins, and
                     ' i_start marks where it begins. A longer run yields only its first 32 characters.
                     If q1 >= "a" And q1 <= "f" Then
@@ -143,13 +143,13 @@ Partial Public Class checksum_lookup
                         GoTo continue1
                     End If
                     cnt = cnt + 1
-                    If cnt = 1 Then i_start = cnt2
+                    If cnt = 1 Then i_start = i
                     If cnt = 32 Then
                         getout = -1
                         Exit For
                     End If
 continue1:
-                Next cnt2
+                Next i
                 If getout = -1 Then
                     fn = ""
                     cv_checksum = Mid(wline, i_start, 32)

@@ -214,7 +214,7 @@ Partial Public Class checksum_lookup
             ' is there any text on the clipboard?
             If cb_data.GetDataPresent(DataFormats.Text) Then
                 ' yes, so get the data
-                Dim rawdata As String = CType(cb_data.GetData(DataFormats.Text), String)
+                Dim rawdata As String = cb_data.GetData(DataFormats.Text)
                 ' Removes "Checksums " wherever it occurs in the text, not only at the start.
                 rawdata = Replace(rawdata, "Checksums ", "")
                 lookup_all_etree_ProgressBar.Value = 0

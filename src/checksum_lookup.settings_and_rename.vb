@@ -234,7 +234,7 @@ Partial Public Class checksum_lookup
 
     Private Sub DataGridView1_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentDoubleClick
         ' Column 6 holds the id and column 0 the checksum.
-        grid_doubleclick(CStr(DataGridView1.CurrentRow.Cells(6).Value), CStr(DataGridView1.CurrentRow.Cells(0).Value))
+        grid_doubleclick(DataGridView1.CurrentRow.Cells(6).Value, DataGridView1.CurrentRow.Cells(0).Value)
     End Sub
 
 
@@ -485,7 +485,7 @@ endloop1:
                 End If
             Next
         Else
-            grid_doubleclick(CStr(DataGridView3.CurrentRow.Cells(4).Value), "")
+            grid_doubleclick(DataGridView3.CurrentRow.Cells(4).Value, "")
         End If
     End Sub
 
