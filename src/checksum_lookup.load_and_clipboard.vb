@@ -327,9 +327,9 @@ Partial Public Class checksum_lookup
     ByVal tdbadapter_gd As checksum_lookup_DataDataSetTableAdapters.lb_checksum2TableAdapter, ByVal start_row As Integer)
         Dim lb_checksumDataTable As DataTable
         Dim i, x, y, z As Integer
-        ' Clears only the entries filled by the previous lookup, then marks the table empty
-        ' with -1.
-        For i = 0 To last_lb_tbl
+        ' Clears every entry, since Lookup Listbox marks the table empty with -1 before its
+        ' first group, then marks it empty.
+        For i = 0 To max_lb_tbl
             lb_tbl(i) = 0
             lb_xref_tbl(i) = 0
             lb_type_m(i) = 0

@@ -41,6 +41,17 @@ Public Class clipboard_tests
     End Sub
 
     <Fact>
+    Public Sub a_listbox_lookup_after_it_lists_as_missing_only_the_types_given_in_the_folder()
+        start(rows)
+        lookup("t01.flac:" & cs(1))
+        write_files(root, "md5 only/a.md5", cs(11) & " *t01.flac")
+        drop(f, IO.Path.Combine(root, "md5 only"))
+        click(f.lookup_from_files)
+        Assert.Equal(New String() {"start of", cs(11), "end of"}, Enumerable.Range(0, 3).Select(Function(i) CStr(f.DataGridView1.Rows(i).Cells(0).Value)).ToArray())
+        Assert.Equal(4, f.DataGridView1.Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub a_clipboard_without_text_is_reported()
         start(rows)
         Clipboard.SetImage(New Drawing.Bitmap(2, 2))
