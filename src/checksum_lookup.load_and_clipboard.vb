@@ -166,14 +166,14 @@ Partial Public Class checksum_lookup
     End Sub
 
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Cancel returns before anything is loaded.
         If MsgBox("confirm run batch loader from files-test-1", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
         batch_load()
     End Sub
 
 
-    Private Sub lookup_from_clipboard_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lookup_from_clipboard.Click
+    Private Sub lookup_from_clipboard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lookup_from_clipboard.Click
         Dim tdbadapter_lb As checksum_lookup_DataDataSetTableAdapters.lb_checksum1TableAdapter
         Dim tdbadapter_gd As checksum_lookup_DataDataSetTableAdapters.lb_checksum2TableAdapter
         Dim lb_checksumDataTable As DataTable
@@ -434,7 +434,7 @@ Partial Public Class checksum_lookup
     End Sub
 
 
-    Private Sub ListBox2_DragOver1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListBox2.DragOver
+    Private Sub ListBox2_DragOver(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListBox2.DragOver
         Try
             ' Only file and folder drops are accepted, as copies.
             If e.Data.GetDataPresent(DataFormats.FileDrop) Then

@@ -89,7 +89,7 @@ Partial Public Class checksum_lookup
 
     End Sub
 
-    Private Sub browse1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles browse_getfilestart.Click
+    Private Sub browse_getfilestart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles browse_getfilestart.Click
         Dim myFolderBrowserDialog As New FolderBrowserDialog
         myFolderBrowserDialog.RootFolder = System.Environment.SpecialFolder.Desktop
 
